@@ -1,0 +1,3 @@
+Public Class frmsplash
+
+End Class
