@@ -41,6 +41,14 @@ Partial Public Class CLSVoice
         End If
     End Sub
 
+    Sub isSpFlagPurgeBeforeSpeak(ByVal chk As Boolean)
+        m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak)
+    End Sub
+
+    Sub isSVSFlagsAsync(ByVal chk As Boolean)
+        m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFlagsAsync)
+    End Sub
+
     ''' <summary>
     ''' Any nonzero cond sets Flag and zero clears it, e.g. base 3 with Flag 2 gives 1 when cond is
     ''' 0 and 3 otherwise.

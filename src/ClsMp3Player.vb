@@ -5,14 +5,7 @@ Public Class ClsMp3Player
 
 #Region "API Declarations"
 
-    Private Declare Ansi Function mciSendString Lib "winmm.dll" Alias "mciSendStringA" (ByVal lpstrCommand As String, _
-                                                                                        ByVal lpstrReturnString As String, _
-                                                                                        ByVal uReturnLength As Integer, _
-                                                                                        ByVal hwndCallback As IntPtr) As Integer
 
-    Private Declare Ansi Function mciGetErrorString Lib "winmm.dll" Alias "mciGetErrorStringA" (ByVal dwError As Integer, _
-                                                                                               ByVal lpstrBuffer As String, _
-                                                                                               ByVal uLength As Integer) As Integer
 #End Region
 
 #Region "Interface"

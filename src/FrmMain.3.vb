@@ -238,7 +238,7 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub SettingsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SettingsToolStripMenuItem.Click
-        My.Forms.frmmainsetting.ShowDialog()
+        My.Forms.frmminisettings.ShowDialog()
     End Sub
 
     Public Sub PictureBox11_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox11.Click

@@ -342,7 +342,7 @@ Partial Public Class FrmMain
 
 #Region "Èí¼þÉèÖÃƵ³ÝÌƼ"
     Private Sub picsetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picsetting.Click
-        frmmainsetting.ShowDialog()
+        frmminisettings.ShowDialog()
     End Sub
 
     Private Sub picsetting_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picsetting.MouseDown

@@ -9,7 +9,6 @@ Imports System.Net
 Imports Microsoft.Win32
 Imports System.Data.OleDb
 
-Imports Interop
 Imports System.Web
 
 

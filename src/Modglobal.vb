@@ -4,8 +4,6 @@ Module Modglobal
     Public Declare Function GetHardwareID Lib "HardwareID.DLL" (ByVal HDD As Boolean, ByVal NIC As Boolean, ByVal CPU As Boolean, ByVal BIOS As Boolean, ByVal RegCode As String) As String
     Public g_AppPath As String
     Public g_SettingsPath As String
-    Public Declare Function ReleaseCapture Lib "user32" () As Long
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByVal lParam As Int32) As Long
     Public Const WM_NCLBUTTONDOWN As Int32 = &HA1
     Public Const HTCAPTION As Int32 = 2
     Public g_FrmName As String
@@ -16,9 +14,6 @@ Module Modglobal
     Public g_xmlConfigurePath As String
     Public SuccessFlag As Boolean = False
     Public g_bHotKeyEnable As Boolean
-    Public Declare Function GetClassLong Lib "user32" Alias "GetClassLongA" (ByVal hwnd As Int32, ByVal nIndex As Int32) As Int32
-    Public Declare Function SetClassLong Lib "user32" Alias "SetClassLongA" (ByVal hwnd As Int32, ByVal nIndex As Int32, ByVal dwNewLong As Long) As Int32
-    Public Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Int32, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Int32) As Long
     Public Const CS_DROPSHADOW As Int32 = &H20000
     Public Const GCL_STYLE As Int32 = (-26)
     Public g_strLastDoc As String
@@ -80,10 +75,7 @@ Module Modglobal
     Public g_bWatchClipboard As Boolean
     Public g_bEscapeClipboard As Boolean
 
-    Public Declare Function GetWindowText Lib "user32" Alias "GetWindowTextA" (ByVal hwnd As IntPtr, ByVal lpString As String, ByVal cch As Integer) As Integer
-    Public Declare Function GetWindowTextLength Lib "user32" Alias "GetWindowTextLengthA" (ByVal hwnd As IntPtr) As Integer
 
-    Public Declare Function GetForegroundWindow Lib "user32" () As Integer
     Public Declare Function ScreenToClient Lib "user32" (ByVal hwnd As Long, ByRef lpPoint As POINTAPI) As Long
     Public Declare Function GetCursorPos Lib "user32" (ByRef lpPoint As POINTAPI) As Boolean
     Public Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Integer, ByRef lpRect As RECT) As Boolean
@@ -102,9 +94,6 @@ Module Modglobal
     Public returnColorFlag As Boolean
     ' True if some text was selected to speak; the text changed to color returns to the pasted point
 
-    Public Declare Auto Function RegisterHotKey Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal id As Integer, ByVal fsModifiers As Integer, ByVal vk As Integer) As Boolean
-    Public Declare Auto Function UnRegisterHotKey Lib "user32.dll" Alias "UnregisterHotKey" (ByVal hwnd As IntPtr, ByVal id As Integer) As Boolean
-    Public Declare Sub keybd_event Lib "user32.dll" (ByVal bVk As Integer, ByVal bScan As Integer, ByVal dwFlags As Integer, ByVal dwExtraInfo As Integer)
 
     Public g_readers() As CLSVoice.VM
     Public g_PE As CLSNLP
@@ -341,16 +330,7 @@ Module Modglobal
 
     End Function
 
-    Public Declare Function CreateRoundRectRgn Lib "gdi32" (ByVal X1 As Integer, _
-        ByVal Y1 As Integer, _
-        ByVal X2 As Integer, _
-        ByVal Y2 As Integer, _
-        ByVal X3 As Integer, _
-        ByVal Y3 As Integer) As Integer
 
-    Public Declare Function SetWindowRgn Lib "user32" (ByVal hWnd As Integer, _
-        ByVal hRgn As Integer, _
-        ByVal bRedraw As Boolean) As Integer
 
     ''' <summary>
     ''' Each key has the same name as its variable, and savedata must use the same keys. A missing
@@ -622,7 +602,7 @@ Module Modglobal
         Dim i As Integer
         cmbbox.Items.Clear()
         For i = 0 To g_Areaders.Length - 1
-            cmbbox.Items.Add(g_Areaders(i).ShowName())
+            cmbbox.Items.Add(g_Areaders(i).ShowName)
         Next
         If g_nReader < cmbbox.Items.Count Then
             cmbbox.SelectedIndex = g_nReader
@@ -634,7 +614,7 @@ Module Modglobal
         Dim i As Integer
         cmbbox.Items.Clear()
         For i = 0 To g_Reader.Length - 1
-            cmbbox.Items.Add(g_Reader(i).ShowName())
+            cmbbox.Items.Add(g_Reader(i).ShowName)
         Next
         If g_nReader < cmbbox.Items.Count Then
             cmbbox.SelectedIndex = g_nReader

@@ -27,6 +27,36 @@ Namespace My
 #End If
 #End Region
 
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/RegWeb.asmx")> _
+        Public ReadOnly Property DrareZo_RegWeb_Service() As String
+            Get
+                Return CType(Me("DrareZo_RegWeb_Service"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/tongji.asmx")> _
+        Public ReadOnly Property DrareZo_tongji_Service() As String
+            Get
+                Return CType(Me("DrareZo_tongji_Service"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost/navcode.asmx")> _
+        Public ReadOnly Property DrareZo_navcode_Service() As String
+            Get
+                Return CType(Me("DrareZo_navcode_Service"), String)
+            End Get
+        End Property
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
 
