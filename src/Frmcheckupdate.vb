@@ -1,0 +1,3 @@
+Public Class Frmcheckupdate
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmccup
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmmp3update
+    Inherits System.Windows.Forms.Form
+End Class

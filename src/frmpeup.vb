@@ -1,0 +1,3 @@
+Public Class frmpeup
+    Inherits System.Windows.Forms.Form
+End Class
