@@ -59,14 +59,14 @@ L0:
 
     Sub setserialnumber(ByVal Str1 As String)
         serialnumber = Str1
-        xmlConfigure.SetXML(g_MyDocument & "\Settings.xml", "FrmSet", "SN", serialnumber)
-        xmlConfigure.SetXML(g_MyDocument & "\Settings.xml", "FrmSet", "VN", SoftwareType)
+        xmlConfigure.SetXML(g_MyDocument & "\settings.xml", "FrmSet", "SN", serialnumber)
+        xmlConfigure.SetXML(g_MyDocument & "\settings.xml", "FrmSet", "VN", SoftwareType)
         Call GetVerBySN(serialnumber)
     End Sub
 
     Public Sub New()
         ' With no saved key the default is "".
-        serialnumber = xmlConfigure.LoadXML(g_MyDocument & "\Settings.xml", "FrmSet", "SN", "")
+        serialnumber = xmlConfigure.LoadXML(g_MyDocument & "\settings.xml", "FrmSet", "SN", "")
         Call GetVerBySN(serialnumber)
     End Sub
 End Class

@@ -35,7 +35,7 @@ Public Class frmreg
             Return intflag
         End If
 
-        xmlConfigure.SetXML(g_MyDocument & "\Settings.xml", "FrmSet", "SN", registrationcode)
+        xmlConfigure.SetXML(g_MyDocument & "\settings.xml", "FrmSet", "SN", registrationcode)
 
         clsvadidation.setserialnumber(registrationcode)
 

@@ -143,13 +143,17 @@ Public Class frmsystem
         End If
         ' Copies from the program folder only when the file is missing, so an existing user copy
         ' is kept.
-        If File.Exists(g_MyDocument + "\Settings.xml") Then
+        If File.Exists(g_MyDocument + "\settings.xml") Then
         Else
-            File.Copy(g_AppPath & "\Settings.xml", g_MyDocument + "\Settings.xml")
+            File.Copy(g_AppPath & "\settings.xml", g_MyDocument + "\settings.xml")
         End If
         If File.Exists(g_MyDocument + "\PE.xml") Then
         Else
             File.Copy(g_AppPath & "\PE.xml", g_MyDocument + "\PE.xml")
+        End If
+        If File.Exists(g_MyDocument + "\netvoices.xml") Then
+        Else
+            File.Copy(g_AppPath & "\netvoices.xml", g_MyDocument + "\netvoices.xml")
         End If
 
 
@@ -161,7 +165,6 @@ Public Class frmsystem
         g_nSpeed = 0
         g_nReader = 0
 
-        ' Windows file names ignore case, so this is the same file as Settings.xml above.
         strIniFilePath = g_MyDocument & "\settings.xml"
 
         g_xmlConfigurePath = strIniFilePath
