@@ -67,19 +67,19 @@ Public Class FormAD
     End Sub
 
     Private Sub picorder_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picorder.MouseEnter
-        picorder.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "\picture\order_down.png")
+        picorder.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "/picture/order_down.png")
     End Sub
 
     Private Sub picorder_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles picorder.MouseLeave
-        picorder.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "\picture\order_on.png")
+        picorder.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "/picture/order_on.png")
     End Sub
 
     Private Sub Picturebox2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseEnter
-        PictureBox2.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "\picture\continue_down.png")
+        PictureBox2.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "/picture/continue_down.png")
     End Sub
 
     Private Sub PictureBox2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox2.MouseLeave
-        PictureBox2.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "\picture\continue_on.png")
+        PictureBox2.Image = System.Drawing.Bitmap.FromFile(g_AppPath + "/picture/continue_on.png")
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click

@@ -59,8 +59,8 @@ Partial Public Class FrmMain
         addvoicepanel()
 
         Try
-            Button3.Image = System.Drawing.Image.FromFile(g_AppPath + "\picture\Buttons\previous.jpg")
-            Button4.Image = System.Drawing.Image.FromFile(g_AppPath + "\picture\Buttons\next.jpg")
+            Button3.Image = System.Drawing.Image.FromFile(g_AppPath + "/picture/Buttons/previous.jpg")
+            Button4.Image = System.Drawing.Image.FromFile(g_AppPath + "/picture/Buttons/next.jpg")
             If g_bWordPrediction Then
                 PictureBox10.Image = System.Drawing.Image.FromFile(g_AppPath + "/picture/tools/na11_main_specheck_on01.png")
             Else

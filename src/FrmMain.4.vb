@@ -605,11 +605,11 @@ Partial Public Class FrmMain
     Private Sub Panel33_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel33.MouseEnter
         ' Windows accepts both slash and backslash as separators, so these paths load the same way
         ' as the slash-separated ones.
-        Panel33.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_help02.png")
+        Panel33.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_help02.png")
     End Sub
 
     Private Sub Panel33_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel33.MouseLeave
-        Panel33.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_help01.png")
+        Panel33.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_help01.png")
     End Sub
 
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
@@ -620,37 +620,37 @@ Partial Public Class FrmMain
 
     End Sub
     Private Sub Panel34_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel34.MouseEnter
-        Panel34.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_min02.png")
+        Panel34.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_min02.png")
     End Sub
 
     Private Sub Panel34_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel34.MouseLeave
-        Panel34.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_min01.png")
+        Panel34.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_min01.png")
     End Sub
 
     Private Sub Panel35_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel35.MouseEnter
-        Panel35.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_max02.png")
+        Panel35.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_max02.png")
     End Sub
 
     Private Sub Panel35_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel35.MouseLeave
-        Panel35.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_max01.png")
+        Panel35.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_max01.png")
     End Sub
 
     Private Sub Panel36_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel36.MouseEnter
-        Panel36.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_close02.png")
+        Panel36.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_close02.png")
     End Sub
 
     Private Sub Panel36_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Panel36.MouseLeave
-        Panel36.BackgroundImage = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_close01.png")
+        Panel36.BackgroundImage = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_close01.png")
     End Sub
 #End Region
 
 #Region "Picother"
     Private Sub Picmp3_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picmp3.MouseEnter
-        Picmp3.Image = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_mp302.png")
+        Picmp3.Image = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_mp302.png")
     End Sub
 
     Private Sub Picmp3_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picmp3.MouseLeave
-        Picmp3.Image = Image.FromFile(g_AppPath + "\picture\main\button\na11_main_mp301.png")
+        Picmp3.Image = Image.FromFile(g_AppPath + "/picture/main/button/na11_main_mp301.png")
     End Sub
     Private Sub PicR_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PicR.MouseEnter
         ' The reader image reacts to hover only while currentpanel is 1, and the upgrade image
@@ -689,13 +689,13 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub PictureBox11_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox11.MouseDown
-        PictureBox11.Image = Image.FromFile(g_AppPath + "\picture\na11_main_fbar03.png")
+        PictureBox11.Image = Image.FromFile(g_AppPath + "/picture/na11_main_fbar03.png")
     End Sub
     Private Sub PictureBox11_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox11.MouseEnter
-        PictureBox11.Image = Image.FromFile(g_AppPath + "\picture\na11_main_fbar02.png")
+        PictureBox11.Image = Image.FromFile(g_AppPath + "/picture/na11_main_fbar02.png")
     End Sub
     Private Sub PictureBox11_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox11.MouseLeave
-        PictureBox11.Image = Image.FromFile(g_AppPath + "\picture\na11_main_fbar01.png")
+        PictureBox11.Image = Image.FromFile(g_AppPath + "/picture/na11_main_fbar01.png")
     End Sub
 
     Public teshuflag As Integer = 0

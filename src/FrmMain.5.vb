@@ -23,19 +23,19 @@ Partial Public Class FrmMain
     Private Sub PictureBox12_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox12.MouseEnter
         ' Loads from disk on each hover. The file must exist under g_AppPath\picture or FromFile
         ' throws, and nothing here catches it.
-        Me.PictureBox12.Image = Image.FromFile(g_AppPath & "\picture\NR_Reader_zoomin02.png")
+        Me.PictureBox12.Image = Image.FromFile(g_AppPath & "/picture/NR_Reader_zoomin02.png")
     End Sub
 
     Private Sub PictureBox12_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox12.MouseLeave
-        Me.PictureBox12.Image = Image.FromFile(g_AppPath & "\picture\NR_Reader_zoomin01.png")
+        Me.PictureBox12.Image = Image.FromFile(g_AppPath & "/picture/NR_Reader_zoomin01.png")
     End Sub
 
     Private Sub PictureBox13_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox13.MouseEnter
-        Me.PictureBox13.Image = Image.FromFile(g_AppPath & "\picture\NR_Reader_zoomout02.png")
+        Me.PictureBox13.Image = Image.FromFile(g_AppPath & "/picture/NR_Reader_zoomout02.png")
     End Sub
 
     Private Sub PictureBox13_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox13.MouseLeave
-        Me.PictureBox13.Image = Image.FromFile(g_AppPath & "\picture\NR_Reader_zoomout01.png")
+        Me.PictureBox13.Image = Image.FromFile(g_AppPath & "/picture/NR_Reader_zoomout01.png")
     End Sub
 
     Private Sub AboutUsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutUsToolStripMenuItem.Click

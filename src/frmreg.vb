@@ -77,7 +77,7 @@ Public Class frmreg
 
     Private Sub FrmReg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         g_FrmName = "FrmReg"
-        Me.BackgroundImage = System.Drawing.Image.FromFile(g_AppPath & "\picture\back\reg.jpg")
+        Me.BackgroundImage = System.Drawing.Image.FromFile(g_AppPath & "/picture/back/reg.jpg")
 
         count1 = 4
 
