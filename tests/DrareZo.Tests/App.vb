@@ -1,0 +1,59 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Starts the program once per test run the way its start command does (My.Application with
+''' frmsystem as the main form) on a UI thread of its own, with a fresh home folder, and lets
+''' tests act on its forms through that thread.
+''' </summary>
+Public Module App
+    Private ReadOnly Started As Boolean = Start()
+
+    Private Function Start() As Boolean
+        Dim home As String = Path.Combine(Path.GetTempPath(), "dallarix-tests-" & Process.GetCurrentProcess().Id)
+        Directory.CreateDirectory(home)
+        Environment.SetEnvironmentVariable("HOME", home)
+        Dim ui As New Thread(Sub() GetType(FrmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        WaitFor(Function() DrareZo.My.Forms.FrmMain.IsHandleCreated AndAlso DrareZo.My.Forms.FrmMain.Visible, 60)
+        Return True
+    End Function
+
+    ''' <summary>The program's main window, once the start path has shown it.</summary>
+    Public ReadOnly Property Main As FrmMain
+        Get
+            If Not Started Then Throw New InvalidOperationException()
+            Return DrareZo.My.Forms.FrmMain
+        End Get
+    End Property
+
+    ''' <summary>Runs f on the program's UI thread and returns its result.</summary>
+    Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Main.Invoke(f), T)
+    End Function
+
+    Public Sub Ui(ByVal a As Action)
+        Main.Invoke(a)
+    End Sub
+
+    ''' <summary>Calls one of a form's own (private) event handlers on the UI thread, as a click does.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal handler As String)
+        Ui(Sub() target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, New Object() {target, EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>Waits until cond holds (checked on the UI thread) or the time is up; returns cond.</summary>
+    Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim until As Date = Now.AddSeconds(seconds)
+        Do
+            Try
+                If DrareZo.My.Forms.FrmMain.IsHandleCreated AndAlso CBool(DrareZo.My.Forms.FrmMain.Invoke(cond)) Then Return True
+            Catch ex As InvalidOperationException
+            End Try
+            If Now > until Then Return False
+            Thread.Sleep(100)
+        Loop
+    End Function
+End Module
