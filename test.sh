@@ -1,0 +1,20 @@
+#!/usr/bin/env bash
+# Installs what a new machine lacks, builds the program with its stand-ins, and runs the tests
+# under Mono on a private Xvfb display.
+set -euo pipefail
+cd "$(dirname "$0")"
+need=()
+for p in mono:mono-complete Xvfb:xvfb espeak-ng:espeak-ng lame:lame import:imagemagick; do
+  command -v "${p%%:*}" >/dev/null || need+=("${p#*:}")
+done
+if [ ${#need[@]} -gt 0 ]; then
+  apt-get update -qq && DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
+fi
+dotnet build stubs/Explorer -v q -nologo
+dotnet build stubs/TtsService -v q -nologo
+export DISPLAY=:97 MONO_IOMAP=all PATH="$PWD/stubs/Explorer/bin/Debug/net48:$PATH"
+Xvfb "$DISPLAY" -screen 0 1280x900x24 >/dev/null 2>&1 &
+xvfb=$!
+trap 'kill $xvfb 2>/dev/null || true' EXIT
+sleep 1
+dotnet test tests/DrareZo.Tests -nologo
