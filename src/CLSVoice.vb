@@ -634,7 +634,7 @@ Partial Public Class CLSVoice
 
     End Function
 
-    Private Sub Voice1_Bookmark(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Bookmark As String, ByVal BookmarkId As Integer)
+    Private Sub Voice1_Bookmark(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Bookmark As String, ByVal BookmarkId As Integer) Handles Voice.Bookmark
         Debug.Print("Voice1_Bookmark")
     End Sub
 
@@ -642,26 +642,26 @@ Partial Public Class CLSVoice
     ''' <summary>
     ''' Raised after every stream ends, including the speaking done by Convert.
     ''' </summary>
-    Private Sub Voice1_EndStream(ByVal StreamNumber As Integer, ByVal StreamPosition As Object)
+    Private Sub Voice1_EndStream(ByVal StreamNumber As Integer, ByVal StreamPosition As Object) Handles Voice.EndStream
 
         RaiseEvent VoiceEnded()
     End Sub
-    Private Sub Voice1_Sentence(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal CharacterPosition As Integer, ByVal Length As Integer)
+    Private Sub Voice1_Sentence(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal CharacterPosition As Integer, ByVal Length As Integer) Handles Voice.Sentence
         Debug.Print("Voice1_Sentence")
     End Sub
     Public Event VoiceStarted()
-    Private Sub Voice1_StartStream1(ByVal StreamNumber As Integer, ByVal StreamPosition As Object)
+    Private Sub Voice1_StartStream1(ByVal StreamNumber As Integer, ByVal StreamPosition As Object) Handles Voice.StartStream
         ' The event is raised before the debug output, so handlers run first.
         RaiseEvent VoiceStarted()
         Debug.Print("Voice1_StartStream1")
 
     End Sub
     Public Event VoiceViseMe(ByVal viseID As Integer)
-    Private Sub Voice1_Viseme(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Duration As Integer, ByVal NextVisemeId As SpeechVisemeType, ByVal Feature As SpeechVisemeFeature, ByVal CurrentVisemeId As SpeechVisemeType)
+    Private Sub Voice1_Viseme(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal Duration As Integer, ByVal NextVisemeId As SpeechVisemeType, ByVal Feature As SpeechVisemeFeature, ByVal CurrentVisemeId As SpeechVisemeType) Handles Voice.Viseme
         RaiseEvent VoiceViseMe(CurrentVisemeId)
     End Sub
     Public Event VoiceChanged(ByVal T As ISpeechObjectToken)
-    Private Sub Voice1_VoiceChange(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal VoiceObjectToken As SpObjectToken)
+    Private Sub Voice1_VoiceChange(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal VoiceObjectToken As SpObjectToken) Handles Voice.VoiceChange
 
 
         Debug.Print(Me.Voice.AudioOutputStream.Format.Type.ToString())
@@ -673,7 +673,7 @@ Partial Public Class CLSVoice
     ''' CharacterPosition and Length locate the spoken word inside the text passed to Speak, which
     ''' is what the highlighting uses.
     ''' </summary>
-    Private Sub Voice1_Word(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal CharacterPosition As Integer, ByVal Length As Integer)
+    Private Sub Voice1_Word(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal CharacterPosition As Integer, ByVal Length As Integer) Handles Voice.Word
         RaiseEvent VoiceWordHighLight(CharacterPosition, Length)
     End Sub
 
