@@ -133,6 +133,7 @@ Namespace SpeechLib
         Private m_paused As Boolean
         Private m_purges, m_skip, m_streams As Integer
         Private m_last As Thread
+        Private ReadOnly m_events As New Queue(Of Action)
 
         Public Function GetVoices(Optional ByVal RequiredAttributes As String = "", Optional ByVal OptionalAttributes As String = "") As ISpeechObjectTokens
             Return New ISpeechObjectTokens
@@ -196,8 +197,23 @@ Namespace SpeechLib
             Raise(Sub() RaiseEvent EndStream(stream, ms))
         End Sub
 
+        ' Mono may run posted callbacks out of order, so each post raises the queued events in order.
         Private Sub Raise(ByVal e As Action)
-            If m_ctx Is Nothing Then e() Else m_ctx.Post(Sub(s) e(), Nothing)
+            If m_ctx Is Nothing Then e() : Return
+            SyncLock m_events
+                m_events.Enqueue(e)
+            End SyncLock
+            m_ctx.Post(AddressOf RaiseQueued, Nothing)
+        End Sub
+        Private Sub RaiseQueued(ByVal state As Object)
+            Do
+                Dim e As Action
+                SyncLock m_events
+                    If m_events.Count = 0 Then Return
+                    e = m_events.Dequeue()
+                End SyncLock
+                e()
+            Loop
         End Sub
         Public Sub Pause()
             SyncLock m_clock
