@@ -197,7 +197,8 @@ Namespace SpeechLib
             Raise(Sub() RaiseEvent EndStream(stream, ms))
         End Sub
 
-        ' Mono may run posted callbacks out of order, so each post raises the queued events in order.
+        ' Mono may run posted callbacks out of order (and a pool context on several threads), so each
+        ' post raises whatever is queued, in order, one caller at a time.
         Private Sub Raise(ByVal e As Action)
             If m_ctx Is Nothing Then e() : Return
             SyncLock m_events
@@ -206,14 +207,16 @@ Namespace SpeechLib
             m_ctx.Post(AddressOf RaiseQueued, Nothing)
         End Sub
         Private Sub RaiseQueued(ByVal state As Object)
-            Do
-                Dim e As Action
-                SyncLock m_events
-                    If m_events.Count = 0 Then Return
-                    e = m_events.Dequeue()
-                End SyncLock
-                e()
-            Loop
+            SyncLock Me
+                Do
+                    Dim e As Action
+                    SyncLock m_events
+                        If m_events.Count = 0 Then Return
+                        e = m_events.Dequeue()
+                    End SyncLock
+                    e()
+                Loop
+            End SyncLock
         End Sub
         Public Sub Pause()
             SyncLock m_clock
