@@ -139,8 +139,12 @@ Namespace SpeechLib
             Return New ISpeechObjectTokens
         End Function
         Public Function Speak(ByVal Text As String, Optional ByVal Flags As SpeechVoiceSpeakFlags = SpeechVoiceSpeakFlags.SVSFDefault) As Integer
-            ' A purge ends every stream given before it; an empty text only purges.
-            If (Flags And SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak) <> 0 Then Interlocked.Increment(m_purges)
+            ' A purge ends every stream given before it (their EndStream is queued before this returns,
+            ' as with SAPI); an empty text only purges.
+            If (Flags And SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak) <> 0 Then
+                Interlocked.Increment(m_purges)
+                If m_last IsNot Nothing AndAlso m_last IsNot Thread.CurrentThread Then m_last.Join()
+            End If
             If String.IsNullOrEmpty(Text) Then Return 0
             m_streams += 1
             Dim job() As Object = {Text, Flags, m_streams, m_purges, m_last, Voice.Id, Rate, Volume, TryCast(AudioOutputStream, SpFileStream)}
