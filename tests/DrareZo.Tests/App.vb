@@ -18,20 +18,25 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitFor(Function() DrareZo.My.Forms.FrmMain.IsHandleCreated AndAlso DrareZo.My.Forms.FrmMain.Visible, 60)
+        WaitFor(Function() Main.Visible, 60)
         Return True
     End Function
 
-    ''' <summary>The program's main window, once the start path has shown it.</summary>
+    ''' <summary>The program's main window (its UI thread's default instance), once the start path has shown it.</summary>
     Public ReadOnly Property Main As FrmMain
         Get
-            If Not Started Then Throw New InvalidOperationException()
-            Return DrareZo.My.Forms.FrmMain
+            Return Form(Of FrmMain)()
         End Get
     End Property
 
+    ''' <summary>The open form of type T of the program, or Nothing.</summary>
+    Public Function Form(Of T As Form)() As T
+        Return Application.OpenForms.OfType(Of T)().FirstOrDefault()
+    End Function
+
     ''' <summary>Runs f on the program's UI thread and returns its result.</summary>
     Public Function Ui(Of T)(ByVal f As Func(Of T)) As T
+        If Not Started Then Throw New InvalidOperationException()
         Return CType(Main.Invoke(f), T)
     End Function
 
@@ -49,7 +54,7 @@ Public Module App
         Dim until As Date = Now.AddSeconds(seconds)
         Do
             Try
-                If DrareZo.My.Forms.FrmMain.IsHandleCreated AndAlso CBool(DrareZo.My.Forms.FrmMain.Invoke(cond)) Then Return True
+                If Main IsNot Nothing AndAlso CBool(Main.Invoke(cond)) Then Return True
             Catch ex As InvalidOperationException
             End Try
             If Now > until Then Return False
