@@ -13,7 +13,7 @@ if [ -z "${DISPLAY:-}" ]; then
   sleep 1
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/8765) 2>/dev/null; then
-  mono stubs/TtsService/bin/Debug/net48/TtsService.exe 8765 >>/tmp/dallarix-service.log 2>&1 &
+  mono stubs/TtsService/bin/Debug/net48/TtsService.exe 8765 /tmp/dallarix-service.log >/dev/null 2>&1 &
   sleep 1
 fi
 export http_proxy=http://127.0.0.1:8765 MONO_IOMAP=all PATH="$PWD/stubs/Explorer/bin/Debug/net48:$PATH"

@@ -1,6 +1,7 @@
 #!/usr/bin/env bash
 # Installs what a new machine lacks, builds the program with its stand-ins, and runs the tests
-# under Mono on a private Xvfb display.
+# under Mono on a private Xvfb display (the test assembly is its own runner, so the program
+# finds its files beside it).
 set -euo pipefail
 cd "$(dirname "$0")"
 need=()
@@ -12,9 +13,11 @@ if [ ${#need[@]} -gt 0 ]; then
 fi
 dotnet build stubs/Explorer -v q -nologo
 dotnet build stubs/TtsService -v q -nologo
+dotnet build tests/DrareZo.Tests -v q -nologo
 export DISPLAY=:97 MONO_IOMAP=all PATH="$PWD/stubs/Explorer/bin/Debug/net48:$PATH"
 Xvfb "$DISPLAY" -screen 0 1280x900x24 >/dev/null 2>&1 &
 xvfb=$!
 trap 'kill $xvfb 2>/dev/null || true' EXIT
 sleep 1
-dotnet test tests/DrareZo.Tests -nologo
+cd tests/DrareZo.Tests/bin/Debug/net48
+mono DrareZo.Tests.exe 2>/dev/null

@@ -18,7 +18,7 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitFor(Function() Main.Visible, 60)
+        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().Any(Function(f) f.Visible), 60)
         Return True
     End Function
 
@@ -54,7 +54,7 @@ Public Module App
         Dim until As Date = Now.AddSeconds(seconds)
         Do
             Try
-                If Main IsNot Nothing AndAlso CBool(Main.Invoke(cond)) Then Return True
+                If Main IsNot Nothing AndAlso Main.IsHandleCreated AndAlso CBool(Main.Invoke(cond)) Then Return True
             Catch ex As InvalidOperationException
             End Try
             If Now > until Then Return False
