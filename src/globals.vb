@@ -573,7 +573,7 @@ Module Globals
     End Function
 
     Public g_requesttoken As String
-    Public g_usertoken As String
+    Public g_usertoken As String = ""
     Public g_EMcode As String
     Public g_FBinfo As String
     Public g_voicelist As WsVoiceSrv.voicelistresult

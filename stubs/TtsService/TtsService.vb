@@ -2,7 +2,7 @@
 ' api.ttsservice.example, api.speechservice.example and api.vendor.example. It listens on 127.0.0.1 and is
 ' reached as an HTTP proxy (http_proxy=http://127.0.0.1:PORT), so requests arrive in absolute-URI form.
 ' Sentences are spoken by espeak-ng and encoded to MP3 by lame; the voices are those of netvoices.xml.
-'   mono TtsService.exe [port, 8765] [log file, ttsservice.log]
+'   mono TtsService.exe [port, 8765] [log file, ttsservice.log in the temp folder]
 '   TTSSERVICE_QUOTA    characters each recognkey may have spoken (1000000); past it: ERROR_NOENOUGHQUOTA
 '   TTSSERVICE_UPDATE   "true" makes the update check report a newer version (false)
 '   TTSSERVICE_VERSION  the version the update check names (1.93)
@@ -28,7 +28,7 @@ Module TtsService
     Private _quota As Integer = CInt(If(Environment.GetEnvironmentVariable("TTSSERVICE_QUOTA"), "1000000"))
     Private _update As String = If(Environment.GetEnvironmentVariable("TTSSERVICE_UPDATE"), "false").ToLower()
     Private _version As String = If(Environment.GetEnvironmentVariable("TTSSERVICE_VERSION"), "1.93")
-    Private _log As String = "ttsservice.log"
+    Private _log As String = Path.Combine(Path.GetTempPath(), "ttsservice.log")
 
     Sub Main(ByVal args As String())
         Dim port As Integer = If(args.Length > 0, CInt(args(0)), 8765)

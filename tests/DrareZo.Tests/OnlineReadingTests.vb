@@ -1,0 +1,57 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+
+Public Class OnlineReadingTests
+    ''' <summary>
+    ''' An HD voice reads the text sentence by sentence through the online service stand-in (one MP3
+    ''' per sentence, each played to its end) and the buttons return to idle after the last one.
+    ''' </summary>
+    <Fact>
+    Public Sub HdVoiceReadsEachSentenceFromTheServiceToTheEnd()
+        Dim main As FrmMain = App.Main
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+        Dim root As String = Path.GetDirectoryName(GetType(OnlineReadingTests).Assembly.Location)
+        Dim info As New ProcessStartInfo("mono", Path.Combine(root, "../../../../../stubs/TtsService/bin/Debug/net48/TtsService.exe") & " " & port & " " & Path.GetTempFileName())
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        Dim lines As New List(Of String)
+        Dim service As Process = Process.Start(info)
+        AddHandler service.OutputDataReceived, Sub(s, e)
+                                                   SyncLock lines
+                                                       lines.Add(e.Data)
+                                                   End SyncLock
+                                               End Sub
+        service.BeginOutputReadLine()
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        Try
+            WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
+            Assert.True(App.WaitFor(Function() lines.Count > 0))
+            Dim mp3s As Func(Of Integer) = Function()
+                                               SyncLock lines
+                                                   Return lines.FindAll(Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.EndsWith("bytes of MP3")).Count
+                                               End SyncLock
+                                           End Function
+            App.Ui(Sub()
+                       main.RchText.Text = "The first sentence is short. The second one is a little longer. Here is the last."
+                       main.RchText.SelectionStart = 0
+                   End Sub)
+            App.Raise(main, "Label1_Click")
+            App.Ui(Sub() main.CMBnetvoice.SelectedIndex = 1)
+            App.Raise(main, "Pichdvoice_Click")
+            Assert.Equal("US English, Matthew", App.Ui(Function() main.lblReader.Text))
+            App.Raise(main, "PicRead_Click")
+            Assert.True(App.WaitFor(Function() Not main.PicRead.Visible, 5))
+            Assert.True(App.WaitFor(Function() mp3s() = 3 AndAlso main.PicRead.Visible, 40))
+            Assert.Equal(3, mp3s())
+            Assert.True(Directory.GetFiles(Path.Combine(g_MyDocument, "audiotemp"), "*.mp3").Length >= 3)
+        Finally
+            App.Ui(Sub() g_VoiceReaderflag = 0)
+            WebRequest.DefaultWebProxy = proxy
+            service.Kill()
+        End Try
+    End Sub
+End Class
