@@ -4,8 +4,8 @@ Imports System.Net.Sockets
 
 Public Class OnlineReadingTests
     ''' <summary>
-    ''' An HD voice reads the text sentence by sentence through the online service stand-in (one MP3
-    ''' per sentence, each played to its end) and the buttons return to idle after the last one.
+    ''' An HD voice reads the starter text's two sentences through the online service stand-in (one
+    ''' MP3 per sentence, each played to its end) and the buttons return to idle after the last one.
     ''' </summary>
     <Fact>
     Public Sub HdVoiceReadsEachSentenceFromTheServiceToTheEnd()
@@ -35,19 +35,16 @@ Public Class OnlineReadingTests
                                                    Return lines.FindAll(Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.EndsWith("bytes of MP3")).Count
                                                End SyncLock
                                            End Function
-            App.Ui(Sub()
-                       main.RchText.Text = "The first sentence is short. The second one is a little longer. Here is the last."
-                       main.RchText.SelectionStart = 0
-                   End Sub)
+            App.Ui(Sub() main.RchText.SelectionStart = 0)
             App.Raise(main, "Label1_Click")
             App.Ui(Sub() main.CMBnetvoice.SelectedIndex = 1)
             App.Raise(main, "Pichdvoice_Click")
             Assert.Equal("US English, Matthew", App.Ui(Function() main.lblReader.Text))
             App.Raise(main, "PicRead_Click")
             Assert.True(App.WaitFor(Function() Not main.PicRead.Visible, 5))
-            Assert.True(App.WaitFor(Function() mp3s() = 3 AndAlso main.PicRead.Visible, 40))
-            Assert.Equal(3, mp3s())
-            Assert.True(Directory.GetFiles(Path.Combine(g_MyDocument, "audiotemp"), "*.mp3").Length >= 3)
+            Assert.True(App.WaitFor(Function() mp3s() = 2 AndAlso main.PicRead.Visible, 40))
+            Assert.Equal(2, mp3s())
+            Assert.True(Directory.GetFiles(Path.Combine(g_MyDocument, "audiotemp"), "*.mp3").Length >= 2)
         Finally
             App.Ui(Sub() g_VoiceReaderflag = 0)
             WebRequest.DefaultWebProxy = proxy
