@@ -35,7 +35,7 @@ Public Class frmmp3update
         TrkSpeed.Value = g_nMP3Speed
         lblSpeedValue.Text = g_nMP3Speed
         TxtFile.Text = "DallaRix" & Format(Now, "yyyyMMddHHmmss")
-        lblPath.Text = "Folder: " & g_myMp3path & "\Audio"
+        lblPath.Text = "Folder: " & g_myMp3path & "/Audio"
         cmdConvert.Enabled = True
     End Sub
 
@@ -50,8 +50,8 @@ Public Class frmmp3update
         End If
         g_nMP3Reader = cmbVoice.SelectedIndex
         g_nMP3Speed = TrkSpeed.Value
-        If Not Directory.Exists(g_myMp3path & "\Audio") Then Directory.CreateDirectory(g_myMp3path & "\Audio")
-        Dim strFile As String = g_myMp3path & "\Audio\" & TxtFile.Text & lblExt.Text
+        If Not Directory.Exists(g_myMp3path & "/Audio") Then Directory.CreateDirectory(g_myMp3path & "/Audio")
+        Dim strFile As String = g_myMp3path & "/Audio/" & TxtFile.Text & lblExt.Text
         cmdConvert.Enabled = False
         lblPath.Text = "Converting..."
         Application.DoEvents()
