@@ -10,7 +10,16 @@ Public Class frmccup
         ' they go to no window, so the main window neither highlights nor reads on when a line ends.
         strOldFrmName = g_FrmName
         g_FrmName = "frmccup"
+        AddHandler My.Forms.frmsystem.VoiceTotal.Limit, AddressOf VoiceTotal_Limit
         TxtLine.Text = ""
+    End Sub
+
+    ''' <summary>
+    ''' frmsystem shows Frmupgrade on quota only for the main window and the floating bar, so this
+    ''' dialog shows it for its own lines.
+    ''' </summary>
+    Private Sub VoiceTotal_Limit()
+        Frmupgrade.ShowDialog()
     End Sub
 
     Private Sub cmdSpeak_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSpeak.Click
@@ -43,6 +52,7 @@ Public Class frmccup
             My.Forms.frmsystem.VoiceLocal.TTSStop()
         End If
         m_bSpeaking = False
+        RemoveHandler My.Forms.frmsystem.VoiceTotal.Limit, AddressOf VoiceTotal_Limit
         g_FrmName = strOldFrmName
     End Sub
 
