@@ -33,7 +33,7 @@ Partial Public Class FrmMain
 
         Me.Text = "[DallaRix] " + m_Currentfile
         Dim ext1 As String = System.IO.Path.GetExtension(m_Currentfile).ToLower()
-        If ext1 = "txt" Or ext1 = "rtf" Then
+        If ext1 = ".txt" Or ext1 = ".rtf" Then
             RchText.Text = System.IO.File.ReadAllText(m_Currentfile, Encoding.Default)
         Else
             m_Currentfile = g_AppPath + "\InitText.txt"
