@@ -29,6 +29,8 @@ Public Class FrmFind
                 MsgBox("Text not found.", MsgBoxStyle.OkOnly, "DallaRix")
                 cmdFind.Text = "&Find"
             Else
+                ' Mono's Find returns the place but leaves the selection as it was.
+                FrmMain.RchText.Select(CInt(findResult), Len(TxtFind.Text))
                 FrmMain.RchText.Focus()
                 cmdFind.Text = "&Find Next"
             End If
@@ -41,6 +43,8 @@ Public Class FrmFind
                 ' Resetting the caption makes the next click search again from the start.
                 cmdFind.Text = "&Find"
             Else
+                ' Mono's Find returns the place but leaves the selection as it was.
+                FrmMain.RchText.Select(CInt(findResult), Len(TxtFind.Text))
                 FrmMain.RchText.Focus()
             End If
         End If
@@ -87,6 +91,7 @@ Err_Renamed:
             'Continue searching after the text that was just inserted
             Do While .RchText.Find(TxtFind.Text, CInt(start), -1, CType(findoption, RichTextBoxFinds)) <> -1
                 replCount = replCount + 1
+                .RchText.Select(.RchText.Find(TxtFind.Text, CInt(start), -1, CType(findoption, RichTextBoxFinds)), Len(TxtFind.Text))
                 '---------------------------------
                 'SelectedText will be the same
                 'as TxtFind.Text (this is why you

@@ -35,6 +35,8 @@ Partial Public Class FrmMain
         Dim ext1 As String = System.IO.Path.GetExtension(m_Currentfile).ToLower()
         If ext1 = ".txt" Or ext1 = ".rtf" Then
             RchText.Text = System.IO.File.ReadAllText(m_Currentfile, Encoding.Default)
+            ' Text takes RTF as plain characters: an .rtf is read as rich text.
+            If ext1 = ".rtf" Then RchText.LoadFile(m_Currentfile, RichTextBoxStreamType.RichText)
         Else
             m_Currentfile = g_AppPath + "\InitText.txt"
             Me.Text = "[DallaRix] " + m_Currentfile
@@ -388,7 +390,8 @@ Partial Public Class FrmMain
                 RchText.SaveFile(m_Currentfile, RichTextBoxStreamType.RichText) 'Serializes the rich text box contents to RTF,保存为RTF格式
 
             Else
-                RchText.SaveFile(m_Currentfile, RichTextBoxStreamType.PlainText) '保存为TXT格式
+                ' Mono's plain-text SaveFile ends a line at every wrap and writes ASCII: the text is written as it is.
+                System.IO.File.WriteAllText(m_Currentfile, RchText.Text, Encoding.Default) '保存为TXT格式
             End If
             ' Reached only when the write did not throw, so a failed save leaves the document
             ' marked changed.
@@ -413,7 +416,8 @@ Partial Public Class FrmMain
                 RchText.SaveFile(m_Currentfile, RichTextBoxStreamType.RichText) 'Serializes the rich text box contents to RTF,保存为RTF格式
 
             Else
-                RchText.SaveFile(m_Currentfile, RichTextBoxStreamType.PlainText) '保存为TXT格式
+                ' Mono's plain-text SaveFile ends a line at every wrap and writes ASCII: the text is written as it is.
+                System.IO.File.WriteAllText(m_Currentfile, RchText.Text, Encoding.Default) '保存为TXT格式
             End If
 
             bIsTextChanged = False
