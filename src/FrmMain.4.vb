@@ -317,7 +317,8 @@ Partial Public Class FrmMain
 
     Private Sub PictureBox8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox8.Click
         Try
-            RchText.Paste()
+            ' Mono pastes a RichTextBox's copy as RTF, which Undo can't take back and which ends in a new line: the text is pasted.
+            RchText.Paste(DataFormats.GetFormat(DataFormats.Text))
         Catch ex As Exception
 
         End Try
