@@ -18,7 +18,8 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitFor(Function() Main.Visible, 60)
+        ' The check runs on the UI thread while this module is still being initialized: it must not touch the module.
+        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().First().Visible, 60)
         Return True
     End Function
 
