@@ -18,8 +18,7 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        ' The check runs on the UI thread while this module is still being initialized: it must not touch the module.
-        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().First().Visible, 60)
+        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().Any(Function(f) f.Visible), 60)
         Return True
     End Function
 
@@ -55,7 +54,7 @@ Public Module App
         Dim until As Date = Now.AddSeconds(seconds)
         Do
             Try
-                If Main IsNot Nothing AndAlso CBool(Main.Invoke(cond)) Then Return True
+                If Main IsNot Nothing AndAlso Main.IsHandleCreated AndAlso CBool(Main.Invoke(cond)) Then Return True
             Catch ex As InvalidOperationException
             End Try
             If Now > until Then Return False
