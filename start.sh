@@ -1,7 +1,7 @@
 #!/usr/bin/env bash
 # Starts DallaRix under Mono with its stand-ins: the online service stand-in on 127.0.0.1:8765
 # reached through http_proxy, explorer.exe on PATH, MONO_IOMAP for "\" paths, and a display
-# (an Xvfb on :99 when DISPLAY is not set).
+# (an Xvfb on :99 with openbox when DISPLAY is not set).
 set -euo pipefail
 cd "$(dirname "$0")"
 [ -f src/bin/Debug/net48/DrareZo.exe ] || dotnet build src -v q -nologo
@@ -11,6 +11,8 @@ if [ -z "${DISPLAY:-}" ]; then
   export DISPLAY=:99
   Xvfb :99 -screen 0 1280x900x24 >/dev/null 2>&1 &
   sleep 1
+  # A window manager, so that minimize and maximize have someone to ask.
+  command -v openbox >/dev/null && { openbox >/dev/null 2>&1 & }
 fi
 if ! (exec 3<>/dev/tcp/127.0.0.1/8765) 2>/dev/null; then
   mono stubs/TtsService/bin/Debug/net48/TtsService.exe 8765 /tmp/dallarix-service.log >/dev/null 2>&1 &
