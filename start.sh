@@ -19,4 +19,8 @@ if ! (exec 3<>/dev/tcp/127.0.0.1/8765) 2>/dev/null; then
   sleep 1
 fi
 export http_proxy=http://127.0.0.1:8765 MONO_IOMAP=all PATH="$PWD/stubs/Explorer/bin/Debug/net48:$PATH"
-exec mono src/bin/Debug/net48/DrareZo.exe "$@"
+# Mono names every other Mono process "mono-sgen"; run under a copy of the runtime named after the
+# program, so that the single-instance check (processes by name) sees a copy already running.
+runtime=/tmp/dallarix-mono/DrareZo
+[ -x "$runtime" ] || { mkdir -p "${runtime%/*}" && cp "$(readlink -f "$(command -v mono)")" "$runtime"; }
+exec "$runtime" src/bin/Debug/net48/DrareZo.exe "$@"
