@@ -5,7 +5,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 need=()
-for p in mono:mono-complete Xvfb:xvfb espeak-ng:espeak-ng lame:lame import:imagemagick openbox:openbox; do
+for p in mono:mono-complete Xvfb:xvfb espeak-ng:espeak-ng lame:lame import:imagemagick openbox:openbox xdotool:xdotool; do
   command -v "${p%%:*}" >/dev/null || need+=("${p#*:}")
 done
 if [ ${#need[@]} -gt 0 ]; then
@@ -20,4 +20,5 @@ xvfb=$!
 trap 'kill $xvfb 2>/dev/null || true' EXIT
 sleep 1
 cd tests/DrareZo.Tests/bin/Debug/net48
-mono DrareZo.Tests.exe 2>/dev/null
+# A fresh home: the program keeps its files in $HOME/VelteRel.
+HOME="$(mktemp -d)" mono DrareZo.Tests.exe 2>/dev/null

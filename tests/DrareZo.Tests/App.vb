@@ -1,19 +1,15 @@
-Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
 ''' Starts the program once per test run the way its start command does (My.Application with
-''' frmsystem as the main form) on a UI thread of its own, with a fresh home folder, and lets
+''' frmsystem as the main form) on a UI thread of its own (test.sh gives it a fresh home folder), and lets
 ''' tests act on its forms through that thread.
 ''' </summary>
 Public Module App
     Private ReadOnly Started As Boolean = Start()
 
     Private Function Start() As Boolean
-        Dim home As String = Path.Combine(Path.GetTempPath(), "dallarix-tests-" & Process.GetCurrentProcess().Id)
-        Directory.CreateDirectory(home)
-        Environment.SetEnvironmentVariable("HOME", home)
         Dim ui As New Thread(Sub() GetType(FrmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
