@@ -187,7 +187,7 @@ Partial Public Class FrmMain
                 ' Fewer than ten words from g_WordNBas means a second list from g_WordN fills the
                 ' rest of the page.
                 If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                    ja = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
+                    ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
                 Else
                     ja = ""
                 End If
@@ -215,7 +215,7 @@ Partial Public Class FrmMain
             Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, HTLEFT, 1)
             BasNum = HTLEFT - (UBound(Split(Trim(jtestinto), " ")))
             If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                ja = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
+                ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
             Else
                 ja = ""
             End If

@@ -754,7 +754,9 @@ k1:
     End Sub
 
     Private Sub RchText_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles RchText.KeyDown
-
+        ' g_bIsSpell and m_nReadMode follow the Tools menu flags before rchText_KeyPress reads them.
+        GetKeyReadMode()
+        GetReadMode()
     End Sub
 
     Private Sub ListView1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListView1.Click

@@ -65,6 +65,39 @@ Partial Public Class FrmMain
     End Function
 
     Private Sub rchText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles RchText.KeyPress
+        Dim sSay As String = ""
+        If g_bWordPrediction Then
+            ' The key is not in the text yet, so FString is the word with it; PicKeydown replaces
+            ' all but its last character.
+            FString = GetWord() & e.KeyChar
+            If Panel45.Visible And Char.IsDigit(e.KeyChar) Then
+                PicKeydown(Asc(e.KeyChar))
+                e.Handled = True
+                Panel45.Visible = False
+            ElseIf ISWordFinish(e.KeyChar) Then
+                Panel45.Visible = False
+            Else
+                ' WordHelpDown steps to page 0 and back to -1 when no word begins with FString.
+                PageNum = -1
+                WordHelpDown()
+                Panel45.Location = RchText.GetPositionFromCharIndex(RchText.SelectionStart) + New Size(RchText.Left, RchText.Top + RchText.Font.Height)
+                Panel45.Visible = (PageNum = 0)
+            End If
+        End If
+        If g_bIsSpell And Not e.Handled Then
+            ' The letter in modes 0, 3, 4, 6; the finished word in 1, 3, 4, 5; the finished
+            ' sentence in 2, 4, 5, 6.
+            If m_nReadMode = 0 Or m_nReadMode = 3 Or m_nReadMode = 4 Or m_nReadMode = 6 Then sSay = e.KeyChar
+            If (m_nReadMode = 1 Or m_nReadMode = 3 Or m_nReadMode = 4 Or m_nReadMode = 5) And ISWordFinish(e.KeyChar) Then sSay = GetWord()
+            If (m_nReadMode = 2 Or m_nReadMode >= 4) And ISSenfinish(e.KeyChar) Then sSay = GetSen()
+            If Trim(sSay) <> "" Then
+                If g_VoiceReaderflag = 0 Then
+                    My.Forms.frmsystem.TTSSpeakString(Trim(sSay))
+                Else
+                    My.Forms.frmsystem.VoiceTotal.Speakstring(Trim(sSay), "", g_wReader, g_nSpeed)
+                End If
+            End If
+        End If
     End Sub
 
     ''' <summary>

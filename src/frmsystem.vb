@@ -162,6 +162,7 @@ Public Class frmsystem
 
 
         spellword.AppPath = Application.StartupPath
+        spellword.LoadWordHelp()
         g_nSpeed = 0
         g_nReader = 0
 
