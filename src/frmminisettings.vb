@@ -86,6 +86,16 @@ Public Class frmminisettings
         End If
         ' Only OK sets this flag. Cancel and Close leave every global unchanged.
         g_noChangeComboflag = 1
+        ' The main window shows the chosen voice and speed; the floating bar has neither, and
+        ' FrmMain_Load reads them again when the main window comes back.
+        If g_FrmName = "FrmMain" Then
+            FrmMain.GTrackBar1.Value = g_nSpeed
+            If g_VoiceReaderflag = 0 Then
+                FrmMain.lblReader.Text = g_readers(g_nReader).name
+            Else
+                FrmMain.lblReader.Text = g_Reader(g_netindex).ShowName
+            End If
+        End If
         Me.Close()
     End Sub
 

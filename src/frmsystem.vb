@@ -400,7 +400,7 @@ Public Class frmsystem
 
                         '静音键静音/取消静音
                     Case 11112
-                        If g_FrmName = "Frmfloatingbar" Then
+                        If g_FrmName = "frmfloatingbar" Then
                             Exit Sub
 
                         End If
