@@ -19,6 +19,7 @@ Partial Class frmfloatingbar
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.lblDrag = New System.Windows.Forms.Label
         Me.PicRead = New System.Windows.Forms.Button
         Me.PicPause = New System.Windows.Forms.Button
         Me.PicResume = New System.Windows.Forms.Button
@@ -28,9 +29,18 @@ Partial Class frmfloatingbar
         Me.PicMain = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
+        'lblDrag
+        '
+        Me.lblDrag.Location = New System.Drawing.Point(0, 0)
+        Me.lblDrag.Name = "lblDrag"
+        Me.lblDrag.Size = New System.Drawing.Size(80, 32)
+        Me.lblDrag.TabIndex = 7
+        Me.lblDrag.Text = "Floating Bar"
+        Me.lblDrag.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
         'PicRead
         '
-        Me.PicRead.Location = New System.Drawing.Point(4, 4)
+        Me.PicRead.Location = New System.Drawing.Point(84, 4)
         Me.PicRead.Name = "PicRead"
         Me.PicRead.Size = New System.Drawing.Size(64, 24)
         Me.PicRead.TabIndex = 0
@@ -38,7 +48,7 @@ Partial Class frmfloatingbar
         '
         'PicPause
         '
-        Me.PicPause.Location = New System.Drawing.Point(4, 4)
+        Me.PicPause.Location = New System.Drawing.Point(84, 4)
         Me.PicPause.Name = "PicPause"
         Me.PicPause.Size = New System.Drawing.Size(64, 24)
         Me.PicPause.TabIndex = 1
@@ -47,7 +57,7 @@ Partial Class frmfloatingbar
         '
         'PicResume
         '
-        Me.PicResume.Location = New System.Drawing.Point(4, 4)
+        Me.PicResume.Location = New System.Drawing.Point(84, 4)
         Me.PicResume.Name = "PicResume"
         Me.PicResume.Size = New System.Drawing.Size(64, 24)
         Me.PicResume.TabIndex = 2
@@ -56,7 +66,7 @@ Partial Class frmfloatingbar
         '
         'picwait
         '
-        Me.picwait.Location = New System.Drawing.Point(4, 4)
+        Me.picwait.Location = New System.Drawing.Point(84, 4)
         Me.picwait.Name = "picwait"
         Me.picwait.Size = New System.Drawing.Size(64, 24)
         Me.picwait.TabIndex = 3
@@ -67,7 +77,7 @@ Partial Class frmfloatingbar
         'PicStop
         '
         Me.PicStop.Enabled = False
-        Me.PicStop.Location = New System.Drawing.Point(72, 4)
+        Me.PicStop.Location = New System.Drawing.Point(152, 4)
         Me.PicStop.Name = "PicStop"
         Me.PicStop.Size = New System.Drawing.Size(64, 24)
         Me.PicStop.TabIndex = 4
@@ -75,7 +85,7 @@ Partial Class frmfloatingbar
         '
         'picsetting
         '
-        Me.picsetting.Location = New System.Drawing.Point(140, 4)
+        Me.picsetting.Location = New System.Drawing.Point(220, 4)
         Me.picsetting.Name = "picsetting"
         Me.picsetting.Size = New System.Drawing.Size(64, 24)
         Me.picsetting.TabIndex = 5
@@ -83,7 +93,7 @@ Partial Class frmfloatingbar
         '
         'PicMain
         '
-        Me.PicMain.Location = New System.Drawing.Point(208, 4)
+        Me.PicMain.Location = New System.Drawing.Point(288, 4)
         Me.PicMain.Name = "PicMain"
         Me.PicMain.Size = New System.Drawing.Size(90, 24)
         Me.PicMain.TabIndex = 6
@@ -92,8 +102,7 @@ Partial Class frmfloatingbar
         'frmfloatingbar
         '
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.ClientSize = New System.Drawing.Size(302, 32)
-        Me.ControlBox = False
+        Me.ClientSize = New System.Drawing.Size(382, 32)
         Me.Controls.Add(Me.PicMain)
         Me.Controls.Add(Me.picsetting)
         Me.Controls.Add(Me.PicStop)
@@ -101,8 +110,9 @@ Partial Class frmfloatingbar
         Me.Controls.Add(Me.PicResume)
         Me.Controls.Add(Me.PicPause)
         Me.Controls.Add(Me.PicRead)
+        Me.Controls.Add(Me.lblDrag)
         Me.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedToolWindow
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmfloatingbar"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
@@ -111,6 +121,7 @@ Partial Class frmfloatingbar
         Me.ResumeLayout(False)
 
     End Sub
+    Friend WithEvents lblDrag As System.Windows.Forms.Label
     Friend WithEvents PicRead As System.Windows.Forms.Button
     Friend WithEvents PicPause As System.Windows.Forms.Button
     Friend WithEvents PicResume As System.Windows.Forms.Button

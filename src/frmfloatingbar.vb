@@ -93,6 +93,13 @@ Public Class frmfloatingbar
         Me.Close()
     End Sub
 
+    Private Sub lblDrag_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles lblDrag.MouseDown
+        ' The bar has no border, so this label is where it is dragged from.
+        If (Control.MouseButtons = System.Windows.Forms.MouseButtons.Left) Then
+            DragForm(Me)
+        End If
+    End Sub
+
     Public Sub VoiceN_VoiceEnd()
         StopBtnState()
     End Sub
