@@ -7,13 +7,13 @@ Public Class FloatingBarTests
     ''' </summary>
     <Fact>
     Public Sub BarReadsClipboardAndGoesBackToMainWindow()
-        Dim sys As Form = App.Ui(Function() CType(DrareZo.My.Forms.frmsystem, Form))
+        Dim sys As frmsystem = App.Form(Of frmsystem)()
         App.Ui(Sub()
                    bIsTextChanged = False
                    Clipboard.SetText("One two three four five.")
                    App.Main.PictureBox11_Click(Nothing, EventArgs.Empty)
                End Sub)
-        Dim bar As frmfloatingbar = sys.Invoke(Function() DrareZo.My.Forms.frmfloatingbar)
+        Dim bar As frmfloatingbar = App.Form(Of frmfloatingbar)()
         Assert.True(CBool(sys.Invoke(Function() bar.Visible AndAlso g_FrmName = "frmfloatingbar")))
         sys.Invoke(Sub() bar.PicRead.PerformClick())
         Assert.True(m_bSpeaking)
