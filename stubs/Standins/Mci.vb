@@ -1,7 +1,6 @@
 ' Stand-in for winmm.dll's MCI string interface (mciSendString, mciGetErrorString), which this machine lacks.
 ' No sound device: a clip "plays" for the time its MP3 frames last; "play ... notify" posts MM_MCINOTIFY to the
 ' callback window when that time is up, or at once when the clip is stopped, as MCI does.
-Imports System.Runtime.InteropServices
 
 Public Module winmm
     Private Const MM_MCINOTIFY As Integer = &H3B9
@@ -98,25 +97,8 @@ Public Module winmm
     Private Sub Finish(ByVal c As Clip, ByVal flag As Integer)
         c.Timer.Dispose()
         c.Mode = "stopped"
-        If c.Callback <> IntPtr.Zero Then PostNotify(c.Callback, flag)
+        If c.Callback <> IntPtr.Zero Then user32.PostMessage(c.Callback, MM_MCINOTIFY, New IntPtr(flag), IntPtr.Zero)
         c.Callback = IntPtr.Zero
-    End Sub
-
-    ' Window messages are posted through Mono's internal XplatUI, so they pass the Application message filters.
-    Private Sub PostNotify(ByVal hwnd As IntPtr, ByVal flag As Integer)
-        Dim xplat As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim msgType As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
-        Dim post As Reflection.MethodInfo = xplat.GetMethod("PostMessage", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic, Nothing, New Type() {GetType(IntPtr), msgType, GetType(IntPtr), GetType(IntPtr)}, Nothing)
-        post.Invoke(Nothing, New Object() {hwnd, [Enum].ToObject(msgType, MM_MCINOTIFY), New IntPtr(flag), IntPtr.Zero})
-    End Sub
-
-    ' Writes into the caller's string buffer in place, NUL-terminated, as the native call fills lpstrReturnString.
-    Private Sub WriteBack(ByVal text As String, ByVal buffer As String, ByVal size As Integer)
-        Dim n As Integer = Math.Min(text.Length, Math.Min(size, buffer.Length) - 1)
-        If n < 0 Then Return
-        Dim h As GCHandle = GCHandle.Alloc(buffer, GCHandleType.Pinned)
-        Marshal.Copy((text.Substring(0, n) & ChrW(0)).ToCharArray(), 0, h.AddrOfPinnedObject(), n + 1)
-        h.Free()
     End Sub
 
     ' Length of an MPEG audio layer III stream: the samples of its frames over the sample rate; 0 when none is found.
