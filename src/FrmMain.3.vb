@@ -61,12 +61,13 @@ Partial Public Class FrmMain
                 Application.DoEvents()
                 My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strNow))
             Else
-                m_bSpeaking = True
                 My.Forms.frmsystem.VoiceTotal.clearAllaudiofiles()
-                ' An empty passage speaks nothing and leaves the buttons as they are.
+                ' An empty passage speaks nothing and leaves the buttons as they are. A reading
+                ' that ended within Speakstring (a network error) is left idle.
                 If strNow <> "" Then
+                    m_bSpeaking = True
                     My.Forms.frmsystem.VoiceTotal.Speakstring(Trim(strNow), Trim(strIndex), g_wReader, g_nSpeed)
-                    Call OperationBtnState()
+                    If m_bSpeaking Then Call OperationBtnState()
                 End If
             End If
 

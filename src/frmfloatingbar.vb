@@ -27,9 +27,21 @@ Public Class frmfloatingbar
         Else
             VoiceTotal_Needwait()
             m_bSpeaking = True
+            bneterror = False
             My.Forms.frmsystem.VoiceTotal.firstflag = True
-            My.Forms.frmsystem.VoiceTotal.Speakstring(strNow, "", g_wReader, g_nSpeed)
+            m_sens = Sd.SentenceDetect(strNow)
+            m_sen = 0
+            SpeakSentence()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' The online voice reads the clipboard text's sentences (the detector FrmMain uses) one after
+    ''' another, given as FrmMain gives its own: the current one and the next.
+    ''' </summary>
+    Private m_sens() As String, m_sen As Integer
+    Private Sub SpeakSentence()
+        My.Forms.frmsystem.VoiceTotal.Speakstring(Trim(m_sens(m_sen)), If(m_sen < UBound(m_sens), Trim(m_sens(m_sen + 1)), ""), g_wReader, g_nSpeed)
     End Sub
 
     Public Sub PicPause_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PicPause.Click
@@ -101,7 +113,12 @@ Public Class frmfloatingbar
     End Sub
 
     Public Sub VoiceN_VoiceEnd()
-        StopBtnState()
+        If Not bIsManMadeEnd AndAlso Not bneterror AndAlso m_sen < UBound(m_sens) Then
+            m_sen += 1
+            SpeakSentence()
+        Else
+            StopBtnState()
+        End If
     End Sub
 
     Public Sub VoiceTotal_VoiceStarted()

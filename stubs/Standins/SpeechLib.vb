@@ -140,14 +140,15 @@ Namespace SpeechLib
         End Function
         Public Function Speak(ByVal Text As String, Optional ByVal Flags As SpeechVoiceSpeakFlags = SpeechVoiceSpeakFlags.SVSFDefault) As Integer
             ' A purge ends every stream given before it (their EndStream is queued before this returns,
-            ' as with SAPI); an empty text only purges.
+            ' as with SAPI); an empty or null text with the purge flag alone only purges, with other
+            ' flags it is a stream that starts and ends.
             If (Flags And SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak) <> 0 Then
                 Interlocked.Increment(m_purges)
                 If m_last IsNot Nothing AndAlso m_last IsNot Thread.CurrentThread Then m_last.Join()
             End If
-            If String.IsNullOrEmpty(Text) Then Return 0
+            If String.IsNullOrEmpty(Text) AndAlso Flags = SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak Then Return 0
             m_streams += 1
-            Dim job() As Object = {Text, Flags, m_streams, m_purges, m_last, Voice.Id, Rate, Volume, TryCast(AudioOutputStream, SpFileStream)}
+            Dim job() As Object = {If(Text, ""), Flags, m_streams, m_purges, m_last, Voice.Id, Rate, Volume, TryCast(AudioOutputStream, SpFileStream)}
             m_last = New Thread(AddressOf Render) With {.IsBackground = True}
             m_last.Start(job)
             If (Flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then WaitUntilDone(-1)

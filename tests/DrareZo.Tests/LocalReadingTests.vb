@@ -12,4 +12,22 @@ Public Class LocalReadingTests
         Assert.True(App.WaitFor(Function() App.Main.PicRead.Visible, 30))
         Assert.Equal(Split("Welcome to DallaRix Type or paste your text here then press Read to hear it aloud"), seen.ToArray())
     End Sub
+
+    ''' <summary>An empty text speaks nothing and gives the window back: Read shows and typing works.</summary>
+    <Fact>
+    Public Sub ReadOnAnEmptyTextReturnsToIdle()
+        Dim text As String = App.Ui(Function() App.Main.RchText.Text)
+        Try
+            App.Ui(Sub()
+                       App.Main.RchText.Text = ""
+                       App.Main.PicRead_Click(Nothing, EventArgs.Empty)
+                   End Sub)
+            Assert.True(App.WaitFor(Function() App.Main.PicRead.Visible AndAlso Not App.Main.RchText.ReadOnly, 10))
+        Finally
+            App.Ui(Sub()
+                       App.Main.RchText.Text = text
+                       bIsTextChanged = False
+                   End Sub)
+        End Try
+    End Sub
 End Class

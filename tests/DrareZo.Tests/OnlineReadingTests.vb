@@ -51,4 +51,27 @@ Public Class OnlineReadingTests
             service.Kill()
         End Try
     End Sub
+
+    ''' <summary>With the service not running, each Read ends the reading and gives Read back.</summary>
+    <Fact>
+    Public Sub HdVoiceWithTheServiceStoppedReturnsToIdleEachTime()
+        Dim main As FrmMain = App.Main
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", CType(free.LocalEndpoint, IPEndPoint).Port)
+        free.Stop()
+        Try
+            App.Raise(main, "Label1_Click")
+            App.Raise(main, "Pichdvoice_Click")
+            For i As Integer = 1 To 3
+                App.Ui(Sub() main.RchText.SelectionStart = 0)
+                App.Raise(main, "PicRead_Click")
+                Assert.True(App.WaitFor(Function() main.PicRead.Visible AndAlso Not main.RchText.ReadOnly, 20))
+            Next
+        Finally
+            App.Ui(Sub() g_VoiceReaderflag = 0)
+            WebRequest.DefaultWebProxy = proxy
+        End Try
+    End Sub
 End Class
