@@ -17,6 +17,10 @@ Partial Public Class FrmMain
         Else
             bIsMax = False
             Me.WindowState = FormWindowState.Normal
+            ' Under Mono the form reports Normal while the window manager keeps it maximized, so the
+            ' line above sends nothing; a window shown again is given back its earlier size and place.
+            Me.Hide()
+            Me.Show()
         End If
     End Sub
 
