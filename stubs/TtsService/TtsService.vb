@@ -4,8 +4,7 @@
 ' Sentences are spoken by espeak-ng and encoded to MP3 by lame; the voices are those of netvoices.xml.
 '   mono TtsService.exe [port, 8765] [log file, ttsservice.log in the temp folder]
 '   TTSSERVICE_QUOTA    characters each recognkey may have spoken (1000000); past it: ERROR_NOENOUGHQUOTA
-'   TTSSERVICE_UPDATE   "true" makes the update check report a newer version (false)
-'   TTSSERVICE_VERSION  the version the update check names (1.93)
+'   TTSSERVICE_VERSION  the version the update check names; reported as new when newer than the program's (1.93)
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Net
@@ -26,7 +25,6 @@ Module TtsService
     Private _tokens As New HashSet(Of String)
     Private _used As New Dictionary(Of String, Integer)
     Private _quota As Integer = CInt(If(Environment.GetEnvironmentVariable("TTSSERVICE_QUOTA"), "1000000"))
-    Private _update As String = If(Environment.GetEnvironmentVariable("TTSSERVICE_UPDATE"), "false").ToLower()
     Private _version As String = If(Environment.GetEnvironmentVariable("TTSSERVICE_VERSION"), "1.93")
     Private _log As String = Path.Combine(Path.GetTempPath(), "ttsservice.log")
 
@@ -45,7 +43,7 @@ Module TtsService
         Next
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
-        Log("listening on 127.0.0.1:" & port & ", " & _voices.Count & " voices, quota " & _quota & ", update " & _update)
+        Log("listening on 127.0.0.1:" & port & ", " & _voices.Count & " voices, quota " & _quota & ", version " & _version)
         Do
             Dim client As TcpClient = listener.AcceptTcpClient()
             Dim t As New Thread(Sub() Serve(client))
@@ -146,7 +144,7 @@ Module TtsService
                 type = "audio/mpeg"
                 Return Speak(text, voice, speed)
             Case "/v0/ws/wscheckupdate.php"
-                Return Encoding.UTF8.GetBytes("{""success"":""" & _update & """,""subversion"":""" & _version & """,""address"":""http://www.vendor.example/download.php""}")
+                Return Encoding.UTF8.GetBytes("{""success"":""" & (New Version(_version) > New Version(p("subversion"))).ToString().ToLower() & """,""subversion"":""" & _version & """,""address"":""http://www.vendor.example/download.php""}")
             Case "/v2/user/login"
                 If Not tokenOk Then Return Rst("ERROR_INVALIDREQUESTTOKEN")
                 If p("recognkey") = "" Then Return Rst("ERROR_INVALIDPARAMS")

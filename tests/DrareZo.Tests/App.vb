@@ -1,3 +1,6 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Reflection
 Imports System.Threading
 
@@ -58,3 +61,40 @@ Public Module App
         Loop
     End Function
 End Module
+
+''' <summary>
+''' The online service stand-in started on a free port (TTSSERVICE_VERSION = version when given), its log
+''' lines collected in Lines, the program's web requests pointed at it until Dispose.
+''' </summary>
+Public Class Service
+    Implements IDisposable
+    Public ReadOnly Lines As New List(Of String)
+    Private ReadOnly _proxy As IWebProxy = WebRequest.DefaultWebProxy
+    Private ReadOnly _process As Process
+
+    Public Sub New(Optional ByVal version As String = Nothing)
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+        Dim root As String = Path.GetDirectoryName(GetType(Service).Assembly.Location)
+        Dim info As New ProcessStartInfo("mono", Path.Combine(root, "../../../../../stubs/TtsService/bin/Debug/net48/TtsService.exe") & " " & port & " " & Path.GetTempFileName())
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        If version IsNot Nothing Then info.EnvironmentVariables("TTSSERVICE_VERSION") = version
+        _process = Process.Start(info)
+        AddHandler _process.OutputDataReceived, Sub(s, e)
+                                                    SyncLock Lines
+                                                        Lines.Add(e.Data)
+                                                    End SyncLock
+                                                End Sub
+        _process.BeginOutputReadLine()
+        Assert.True(App.WaitFor(Function() Lines.Count > 0))
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        WebRequest.DefaultWebProxy = _proxy
+        _process.Kill()
+    End Sub
+End Class

@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
 
 Public Class OnlineReadingTests
     ''' <summary>
@@ -10,29 +8,11 @@ Public Class OnlineReadingTests
     <Fact>
     Public Sub HdVoiceReadsEachSentenceFromTheServiceToTheEnd()
         Dim main As FrmMain = App.Main
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
-        Dim root As String = Path.GetDirectoryName(GetType(OnlineReadingTests).Assembly.Location)
-        Dim info As New ProcessStartInfo("mono", Path.Combine(root, "../../../../../stubs/TtsService/bin/Debug/net48/TtsService.exe") & " " & port & " " & Path.GetTempFileName())
-        info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        Dim lines As New List(Of String)
-        Dim service As Process = Process.Start(info)
-        AddHandler service.OutputDataReceived, Sub(s, e)
-                                                   SyncLock lines
-                                                       lines.Add(e.Data)
-                                                   End SyncLock
-                                               End Sub
-        service.BeginOutputReadLine()
-        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        Dim service As New Service()
         Try
-            WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
-            Assert.True(App.WaitFor(Function() lines.Count > 0))
             Dim mp3s As Func(Of Integer) = Function()
-                                               SyncLock lines
-                                                   Return lines.FindAll(Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.EndsWith("bytes of MP3")).Count
+                                               SyncLock service.Lines
+                                                   Return service.Lines.FindAll(Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.EndsWith("bytes of MP3")).Count
                                                End SyncLock
                                            End Function
             App.Ui(Sub() main.RchText.SelectionStart = 0)
@@ -47,8 +27,7 @@ Public Class OnlineReadingTests
             Assert.True(Directory.GetFiles(Path.Combine(g_MyDocument, "audiotemp"), "*.mp3").Length >= 2)
         Finally
             App.Ui(Sub() g_VoiceReaderflag = 0)
-            WebRequest.DefaultWebProxy = proxy
-            service.Kill()
+            service.Dispose()
         End Try
     End Sub
 End Class

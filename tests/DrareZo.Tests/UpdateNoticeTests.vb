@@ -1,23 +1,34 @@
 Public Class UpdateNoticeTests
     ''' <summary>
-    ''' The update check's answer decides: "false" shows nothing; "true" shows the notice with the
-    ''' new version, and Download opens the address through the program's link call and closes.
+    ''' The program's update check asks the service stand-in: the program's own version shows nothing;
+    ''' an older one shows the notice with the service's version, and Download opens the address
+    ''' through the program's link call and closes.
     ''' </summary>
     <Fact>
     Public Sub NoticeShowsOnlyForNewerVersionAndDownloadOpensAddress()
-        Dim done As Reflection.MethodInfo = GetType(FrmMain).GetMethod("BackgroundWorker1_RunWorkerCompleted", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-        Dim address As String = "http://www.vendor.example/download/" & Guid.NewGuid().ToString()
-        Dim check As Action(Of String) = Sub(success) App.Ui(Sub()
-                                                                 g_checkupdate = New WsVoiceSrv.checkupdate With {.success = success, .subversion = "9.9", .address = address}
-                                                                 done.Invoke(App.Main, New Object() {Nothing, Nothing})
-                                                             End Sub)
-        check("false")
-        Assert.False(App.Ui(Function() App.Form(Of Frmcheckupdate)() IsNot Nothing))
-        check("true")
+        Dim main As FrmMain = App.Main
+        Dim version As String = App.Ui(Function() g_SoftVer)
+        Assert.True(App.WaitFor(Function() Not main.Timer1.Enabled AndAlso Not main.BackgroundWorker1.IsBusy))
+        Using New Service("9.9")
+            ' The worker is started again when its answer was lost (the start's voice list shares its WebClient).
+            Dim check As Action(Of String) = Sub(soft)
+                                                 App.Ui(Sub() g_SoftVer = soft)
+                                                 App.Ui(Sub() g_checkupdate = Nothing)
+                                                 Assert.True(App.WaitFor(Function()
+                                                                             If main.BackgroundWorker1.IsBusy Then Return False
+                                                                             If g_checkupdate.subversion = "9.9" Then Return True
+                                                                             main.BackgroundWorker1.RunWorkerAsync()
+                                                                             Return False
+                                                                         End Function))
+                                             End Sub
+            check("9.9")
+            Assert.False(App.Ui(Function() App.Form(Of Frmcheckupdate)() IsNot Nothing))
+            check(version)
+        End Using
         Dim notice As Frmcheckupdate = App.Form(Of Frmcheckupdate)()
         Assert.Contains("9.9", App.Ui(Function() notice.lblUpdate.Text))
         App.Ui(Sub() notice.cmdDownload.PerformClick())
         Assert.True(notice.IsDisposed)
-        Assert.Contains(address, IO.File.ReadAllText(shell32.LinkLogPath()))
+        Assert.EndsWith("http://www.vendor.example/download.php" & vbLf, IO.File.ReadAllText(shell32.LinkLogPath()))
     End Sub
 End Class
