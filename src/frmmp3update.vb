@@ -25,8 +25,10 @@ Public Class frmmp3update
             cmbVoice.Items.Clear()
             For i As Integer = 0 To g_Reader.Length - 1
                 cmbVoice.Items.Add(g_Reader(i).ShowName)
+                ' Reading uses g_wReader; the voice panel leaves g_nReader at the local voice's index.
+                If g_Reader(i).Key = g_wReader Then g_nMP3Reader = i
             Next
-            If g_nMP3Reader < cmbVoice.Items.Count Then cmbVoice.SelectedIndex = g_nMP3Reader
+            cmbVoice.SelectedIndex = If(g_nMP3Reader < cmbVoice.Items.Count, g_nMP3Reader, 0)
             lblExt.Text = ".mp3"
         Else
             InitComboReader(cmbVoice)
