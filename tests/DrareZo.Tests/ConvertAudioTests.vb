@@ -1,7 +1,3 @@
-Imports System.IO
-Imports System.Net
-Imports System.Net.Sockets
-
 Public Class ConvertAudioTests
     ''' <summary>To MP3 with a local voice writes the main window's text as a WAV in the Audio folder and says where.</summary>
     <Fact>
@@ -29,27 +25,9 @@ Public Class ConvertAudioTests
     <Fact>
     Public Sub HdVoicePickedInThePanelWritesItsMp3()
         Dim main As FrmMain = App.Main
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
-        Dim root As String = Path.GetDirectoryName(GetType(ConvertAudioTests).Assembly.Location)
-        Dim info As New ProcessStartInfo("mono", Path.Combine(root, "../../../../../stubs/TtsService/bin/Debug/net48/TtsService.exe") & " " & port & " " & Path.GetTempFileName())
-        info.UseShellExecute = False
-        info.RedirectStandardOutput = True
-        Dim lines As New List(Of String)
-        Dim service As Process = Process.Start(info)
-        AddHandler service.OutputDataReceived, Sub(s, e)
-                                                   SyncLock lines
-                                                       lines.Add(e.Data)
-                                                   End SyncLock
-                                               End Sub
-        service.BeginOutputReadLine()
-        Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
+        Dim service As New Service()
         Dim f As frmmp3update = Nothing
         Try
-            WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", port)
-            Assert.True(App.WaitFor(Function() lines.Count > 0))
             App.Raise(main, "Label1_Click")
             App.Ui(Sub() main.CombLocal.SelectedIndex = 3)
             App.Raise(main, "picfreevoice_Click")
@@ -67,8 +45,8 @@ Public Class ConvertAudioTests
             Assert.True(App.WaitFor(Function() f.lblPath.Text.StartsWith("Saved to:"), 30))
             Dim mp3() As Byte = IO.File.ReadAllBytes(g_myMp3path & "/Audio/hd.mp3")
             Assert.True(mp3(0) = &HFF AndAlso mp3(1) >= &HE0 OrElse Text.Encoding.ASCII.GetString(mp3, 0, 3) = "ID3")
-            SyncLock lines
-                Assert.Contains(lines, Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.Contains("&r=2&"))
+            SyncLock service.Lines
+                Assert.Contains(service.Lines, Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.Contains("&r=2&"))
             End SyncLock
         Finally
             App.Ui(Sub()
@@ -77,8 +55,7 @@ Public Class ConvertAudioTests
             App.Raise(main, "Label1_Click")
             App.Ui(Sub() main.CombLocal.SelectedIndex = 0)
             App.Raise(main, "picfreevoice_Click")
-            WebRequest.DefaultWebProxy = proxy
-            service.Kill()
+            service.Dispose()
         End Try
     End Sub
 End Class

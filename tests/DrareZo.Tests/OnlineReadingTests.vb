@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 
 Public Class OnlineReadingTests
     ''' <summary>
