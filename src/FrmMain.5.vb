@@ -159,7 +159,8 @@ Partial Public Class FrmMain
 
     Private Sub ToolStripMenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem12.Click
         Try
-            RchText.SelectAll()
+            ' Under Mono SelectAll selects nothing when the caret stands after the text's closing new line (a click below the text, or a Select All before).
+            RchText.Select(0, RchText.TextLength)
         Catch ex As Exception
 
         End Try
