@@ -5,7 +5,7 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 need=()
-for p in mono:mono-complete Xvfb:xvfb espeak-ng:espeak-ng lame:lame import:imagemagick openbox:openbox xdotool:xdotool; do
+for p in mono:mono-complete Xvfb:xvfb espeak-ng:espeak-ng lame:lame import:imagemagick openbox:openbox xdotool:xdotool antiword:antiword; do
   command -v "${p%%:*}" >/dev/null || need+=("${p#*:}")
 done
 if [ ${#need[@]} -gt 0 ]; then

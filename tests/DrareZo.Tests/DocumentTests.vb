@@ -70,6 +70,29 @@ Public Class DocumentTests
     End Sub
 
     <Fact>
+    Public Sub OpenShowsTheTextOfAWord97DocAndRefusesAFakeOne()
+        ' Word97.doc: two paragraphs in the smallest Word 97 file antiword reads (its header and one piece of text).
+        Dim doc As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Word97.doc"), fake As String = Path.Combine(Dir, "fake.doc")
+        File.WriteAllText(fake, "no doc")
+        Dim text0 As String = App.Ui(Function() App.Main.RchText.Text), file0 As String = m_Currentfile
+        Try
+            OpenFile(doc)
+            Assert.True(App.WaitFor(Function() m_Currentfile = doc))
+            Assert.Equal("First paragraph." & vbLf & "Second paragraph.", App.Ui(Function() App.Main.RchText.Text).Trim())
+            ' Right-click Select All takes the whole text, the caret after its closing new line as a click below the text leaves it.
+            App.Ui(Sub() App.Main.RchText.Select(App.Main.RchText.TextLength, 0))
+            App.Raise(App.Main, "ToolStripMenuItem12_Click")
+            Assert.Equal(App.Ui(Function() App.Main.RchText.Text), App.Ui(Function() App.Main.RchText.SelectedText))
+
+            OpenFile(fake)
+            Assert.Equal("MessageBoxForm", Answer())
+            Assert.Equal(doc, m_Currentfile)
+        Finally
+            Restore(text0, file0)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SaveWritesTheTextAsItIsAndAnRtfReadsBack()
         ' Longer than a line of the box, so it wraps on screen.
         Dim typed As String = "Café " & String.Join(" ", Enumerable.Repeat("wrapping words", 30)) & vbLf & "End."
