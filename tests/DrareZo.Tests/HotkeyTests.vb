@@ -14,7 +14,7 @@ Public Class HotkeyTests
         Do
             Process.Start("xdotool", "mousemove " & p.X & " " & p.Y & " click 1 sleep 0.5 keydown ctrl+shift sleep 0.3 key Down sleep 0.3 keyup ctrl+shift").WaitForExit()
         Loop Until App.WaitFor(Function() App.Main.GTrackBar1.Value < before, 5) OrElse Now > until
-        Assert.True(App.Ui(Function() App.Main.GTrackBar1.Value < before))
+        Assert.True(App.Ui(Function() App.Main.GTrackBar1.Value < before), "slider " & App.Ui(Function() App.Main.GTrackBar1.Value) & " from " & before)
         Assert.True(App.WaitFor(Function() xmlConfigure.LoadXML(settings, "ReadSet", "Speed", "") = CStr(App.Main.GTrackBar1.Value)))
     End Sub
 End Class

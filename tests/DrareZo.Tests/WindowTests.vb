@@ -18,7 +18,9 @@ Public Class WindowTests
             App.Raise(App.Main, "Panel35_Click")
             Assert.True(App.WaitFor(Function() App.Main.Bounds = before, 10))
         Finally
-            wm.Kill()
+            ' The window manager hands its windows back as it leaves, so the other tests run as before.
+            Process.Start("openbox", "--exit").WaitForExit()
+            If Not wm.WaitForExit(10000) Then wm.Kill()
         End Try
     End Sub
 End Class
