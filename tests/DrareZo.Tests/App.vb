@@ -48,6 +48,14 @@ Public Module App
         Ui(Sub() target.GetType().GetMethod(handler, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(target, New Object() {target, EventArgs.Empty}))
     End Sub
 
+    ''' <summary>A loopback port nothing listens on.</summary>
+    Public Function FreePort() As Integer
+        Dim free As New TcpListener(IPAddress.Loopback, 0)
+        free.Start()
+        FreePort = CType(free.LocalEndpoint, IPEndPoint).Port
+        free.Stop()
+    End Function
+
     ''' <summary>Waits until cond holds (checked on the UI thread) or the time is up; returns cond.</summary>
     Public Function WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
         Dim until As Date = Now.AddSeconds(seconds)
@@ -73,10 +81,7 @@ Public Class Service
     Private ReadOnly _process As Process
 
     Public Sub New(Optional ByVal version As String = Nothing)
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
-        Dim port As Integer = CType(free.LocalEndpoint, IPEndPoint).Port
-        free.Stop()
+        Dim port As Integer = App.FreePort()
         Dim root As String = Path.GetDirectoryName(GetType(Service).Assembly.Location)
         Dim info As New ProcessStartInfo("mono", Path.Combine(root, "../../../../../stubs/TtsService/bin/Debug/net48/TtsService.exe") & " " & port & " " & Path.GetTempFileName())
         info.UseShellExecute = False

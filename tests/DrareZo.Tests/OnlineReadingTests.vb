@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Net
-Imports System.Net.Sockets
 
 Public Class OnlineReadingTests
     ''' <summary>
@@ -37,11 +36,8 @@ Public Class OnlineReadingTests
     <Fact>
     Public Sub HdVoiceWithTheServiceStoppedReturnsToIdleEachTime()
         Dim main As FrmMain = App.Main
-        Dim free As New TcpListener(IPAddress.Loopback, 0)
-        free.Start()
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
-        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", CType(free.LocalEndpoint, IPEndPoint).Port)
-        free.Stop()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", App.FreePort())
         Try
             App.Raise(main, "Label1_Click")
             App.Raise(main, "Pichdvoice_Click")
