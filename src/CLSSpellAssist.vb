@@ -438,7 +438,7 @@ Public Class CLSSpellAssist
                 lngtotal = 9
             End If
 
-            LView.Items.Clear()
+            LView.Clear()
             LView.Columns.Add("单词", 200, HorizontalAlignment.Left)
             For lngfind = 0 To lngtotal
                 LItem = New System.Windows.Forms.ListViewItem

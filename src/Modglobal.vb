@@ -698,8 +698,8 @@ Module Modglobal
         Dim nrKey As Microsoft.Win32.RegistryKey
         ' File Path
         nrKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE", False)
-        key = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\Drarezo\settingpath", False)
-        If key Is Nothing Then
+        key = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\Drarezo\settingpath")
+        If key IsNot Nothing Then
             SetDefaultValue(key, path)
         End If
 

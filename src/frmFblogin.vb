@@ -13,8 +13,9 @@ Public Class frmFblogin
                 fragment = fragment.Substring(1)
             End If
 
-            If fragment.IndexOf("code=") = -1 Then
+            If ("&" & fragment).IndexOf("&code=") = -1 Then
                 frmlogin.AuthFailed()
+                Exit Sub
             Else
                 For Each pairString In fragment.Split(New Char() {"&"})
                     Dim pair() As String = pairString.Split(New Char() {"="})
@@ -25,8 +26,11 @@ Public Class frmFblogin
                     End If
                 Next
             End If
+        Else
+            Exit Sub
         End If
         getaccess()
+        If fbauthtoken = "" Then Exit Sub
         getfbtken()
         fbresult = CType(JsonConvert.DeserializeObject(g_FBinfo, GetType(fbinfo)), fbinfo)
         Debug.Print(fbresult.id)

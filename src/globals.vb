@@ -251,6 +251,7 @@ Module Globals
         For i As Int16 = 0 To voicelistAry.Length - 1
             ReDim Preserve g_AllReader(i)
             g_AllReader(i).Key = voicelistAry(i).Index
+            Lang = ""
             Select Case voicelistAry(i).Lang
                 Case "en_us"
                     Lang = "US English, "
@@ -310,6 +311,7 @@ Module Globals
         For i As Int16 = 0 To voicelistAry.Length - 1
             ReDim Preserve g_Reader(i)
             g_Reader(i).Key = voicelistAry(i).Index
+            Lang = ""
             Select Case voicelistAry(i).Lang
                 Case "en_us"
                     Lang = "US English, "
@@ -559,7 +561,7 @@ Module Globals
         End If
 
         nPeriod = Len(c(1)) - InStrRev(c(1), ".")
-        If nPeriod <> 2 And nPeriod <> 3 Then
+        If nPeriod < 2 Then
             IsValidEmail = False
             Exit Function
 
