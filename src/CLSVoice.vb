@@ -332,6 +332,8 @@ Partial Public Class CLSVoice
         End If
 
 
+        ' The stream in use before is given back once the file is written, so later speech is heard.
+        Dim OutputStream As ISpeechBaseStream = Voice.AudioOutputStream
         Dim FileStream As New SpFileStream
         FileStream.Format.Type = formattype
         ' Create mode overwrites an existing file, and False means no SAPI events are written into
@@ -345,6 +347,7 @@ Partial Public Class CLSVoice
         Me.Voice.WaitUntilDone(-1)
         FileStream.Close()
         FileStream = Nothing
+        Voice.AudioOutputStream = OutputStream
 
     End Sub
     Sub SetVolume(ByVal Volum As Integer)
@@ -597,7 +600,7 @@ Partial Public Class CLSVoice
             Case "400a"
                 Return "Spanish_Bolivia"
             Case "440a"
-                Return "Spanish_Bolivia"
+                Return "Spanish_El_Salvador"
             Case "480a"
                 Return "Spanish_Honduras"
             Case "4c0a"
@@ -607,7 +610,7 @@ Partial Public Class CLSVoice
             Case "441"
                 Return "Swahili"
             Case "041d"
-                Return "Afrikaans"
+                Return "Swedish"
             Case "081d"
                 Return "Swedish_Finland"
             Case "449"

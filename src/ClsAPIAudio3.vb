@@ -418,8 +418,10 @@ Public Class ClsAPIAudio3
         Command = "close all "
         ReturnString = ""
         ' This closes every MCI device opened through this process, the recorder included. The
-        ' three cached player states keep their old values.
+        ' three players are marked Close and their completion timers stopped.
         mciSendString(Command, ReturnString, 0, 0)
+        RecordPlay_State = StateType.Close : AudioPlay_State = StateType.Close : BgAudioPlay_State = StateType.Close
+        Timer_RecordPlay.Enabled = False : Timer_AudioPlay.Enabled = False : Timer_BgAudioPlay.Enabled = False
     End Sub
 
     ''' <summary>
@@ -507,9 +509,9 @@ Public Class ClsAPIAudio3
                     LastErr = ErrInfo
                     InitReccord = False
                     ' When the retried open also fails, the result is that of a fresh call with
-                    ' the 48 kHz 16-bit mono format. LastErr keeps the open error unless that call
-                    ' overwrites it.
-                    InitReccord = InitReccord("SAFT48kHz16BitMono")
+                    ' the 48 kHz 16-bit mono format, unless that format was the one asked for.
+                    ' LastErr keeps the open error unless that call overwrites it.
+                    If AudioFormat <> "SAFT48kHz16BitMono" Then InitReccord = InitReccord("SAFT48kHz16BitMono")
                     Return InitReccord
                 End If
             End If

@@ -180,6 +180,8 @@ Public Class ClsATOVoice
                 End If
             End If
             If Trim(sencondsen) = "" Then
+                ' No second sentence: getAudioCallback fetches nothing after the first.
+                globalstring = ""
                 Exit Sub
             Else
                 ' Kept so getAudioCallback can request the second sentence once the first has
@@ -249,7 +251,11 @@ Public Class ClsATOVoice
             isdown = True
             VoicePlay(info)
             firstflag = False
-            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+            If globalstring <> "" Then
+                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+            Else
+                isdown = False
+            End If
         Else
             If empty = True Then
                 VoicePlay(info)

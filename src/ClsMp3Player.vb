@@ -16,6 +16,7 @@ Public Class ClsMp3Player
     Public Const R_Error As String = "ERROR"
 
     Public Const MM_MCINOTIFY As Integer = &H3B9
+    Public Const MCI_NOTIFY_SUCCESSFUL As Integer = &H1
 
     Private _mp3path As String = ""
     Private _playeralias As String = ""
@@ -233,7 +234,7 @@ Public Class ClsMp3Player
             Case "playing"
                 Return "playing"   'to play music now
             Case Else
-                If M.Substring(0, 6) = "Paused" Then  'if it was suspend play(pause one)
+                If M.Substring(0, 6) = "paused" Then  'if it was suspend play(pause one)
                     Return "Paused"
                 Else
                     Return "unkown"
@@ -251,7 +252,9 @@ Public Class ClsMp3Player
         Private _parent As ClsMp3Player
 
         Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
-            If m.Msg = MM_MCINOTIFY Then
+            ' Only this player's window, and only a clip that played to its end; its device is closed.
+            If m.Msg = MM_MCINOTIFY AndAlso m.HWnd = _parent._msgform.Handle AndAlso m.WParam.ToInt32() = MCI_NOTIFY_SUCCESSFUL Then
+                mciSendString("close " & _parent._playeralias, "", 0, 0)
                 _parent._playeralias = ""
                 _dg.Invoke()
                 Return True

@@ -35,6 +35,7 @@ Public Class dueeTTS
 
         Public isFirstRequestTokenError As Boolean
         Public isFirstUserTokenError As Boolean
+        Public isFirstBuzyError As Boolean
         Public timeLock As ManualResetEvent
         Public timeOutms As Integer
         Public _wc As WebClient
@@ -58,12 +59,14 @@ Public Class dueeTTS
 
 
         ' A WebClient allows one pending operation, so any running download is cancelled first.
+        ' Each attempt waits on an event of its own, so a retry cannot hide the Set that ends the
+        ' previous attempt's wait.
+        requestStc.timeLock = New ManualResetEvent(False)
         requestStc._wc.CancelAsync()
         requestStc._wc.DownloadDataAsync(New Uri(url), requestStc)
 
         ' The timer calls CancelAsync after timeOutms unless the completion handler sets timeLock
         ' first.
-        requestStc.timeLock.Reset()
         ThreadPool.RegisterWaitForSingleObject(requestStc.timeLock, New WaitOrTimerCallback(AddressOf TimeoutCallback), requestStc, requestStc.timeOutms, True)
     End Sub
 
@@ -95,6 +98,7 @@ Public Class dueeTTS
         requestStc._recognKey = recognKey
         requestStc.isFirstRequestTokenError = True
         requestStc.isFirstUserTokenError = True
+        requestStc.isFirstBuzyError = True
         requestStc._wc = Nothing
         requestStc.timeLock = New ManualResetEvent(False)
         requestStc.timeOutms = timeoutms
@@ -155,17 +159,28 @@ Public Class dueeTTS
                         End If
                     Case ERROR_NOENOUGHQUOTA
                         requestStc._cb.Invoke(False, reStr)
-                    Case ERROR_INVALIDPARAMS
+                    Case ERROR_INVALIDPARAMS, ERROR_UNKNOWN
                         requestStc._cb.Invoke(False, reStr)
                     ' The callback is not invoked for this response.
                     Case ERROR_DEPRECATED
                         MsgBox("Please update to the latest version", MsgBoxStyle.OkOnly, "DallaRix")
-                    ' Retried immediately with no count.
+                    ' Retried once; a second busy reply goes to the callback as ERROR_UNKNOWN.
                     Case ERROR_BUZY
-                        startRequest(requestStc)
-                    ' Any other body is taken to be audio.
+                        If (requestStc.isFirstBuzyError) Then
+                            requestStc.isFirstBuzyError = False
+                            startRequest(requestStc)
+                        Else
+                            requestStc._cb.Invoke(False, ERROR_UNKNOWN)
+                        End If
+                    ' Any other body is taken to be audio; a file that cannot be written reports
+                    ' ERROR_UNKNOWN.
                     Case Else
-                        File.WriteAllBytes(requestStc._filepath, result)
+                        Try
+                            File.WriteAllBytes(requestStc._filepath, result)
+                        Catch ex As Exception
+                            requestStc._cb.Invoke(False, ERROR_UNKNOWN)
+                            Return
+                        End Try
                         requestStc._cb.Invoke(True, requestStc._filepath)
                 End Select
             Else

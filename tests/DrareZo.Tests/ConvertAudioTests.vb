@@ -20,7 +20,8 @@ Public Class ConvertAudioTests
 
     ''' <summary>
     ''' After a free voice of index 3 and then Matthew are picked in the voice panel, To MP3 starts on
-    ''' Matthew and Convert writes his MP3 (r=2) from the online service stand-in.
+    ''' Matthew and Convert writes his MP3 (r=2) from the online service stand-in; a file that cannot
+    ''' be written is told and gives Convert back.
     ''' </summary>
     <Fact>
     Public Sub HdVoicePickedInThePanelWritesItsMp3()
@@ -48,6 +49,18 @@ Public Class ConvertAudioTests
             SyncLock service.Lines
                 Assert.Contains(service.Lines, Function(l) l IsNot Nothing AndAlso l.Contains("/v2/tts?") AndAlso l.Contains("&r=2&"))
             End SyncLock
+            ' A name in a folder that does not exist: the failure is told and Convert comes back.
+            App.Ui(Sub()
+                       f.TxtFile.Text = "missing/hd"
+                       f.cmdConvert.PerformClick()
+                   End Sub)
+            Dim box As Form = Nothing
+            Assert.True(App.WaitFor(Function()
+                                        box = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                        Return box IsNot Nothing
+                                    End Function, 30))
+            App.Ui(Sub() box.DialogResult = DialogResult.OK)
+            Assert.True(App.WaitFor(Function() f.cmdConvert.Enabled))
         Finally
             App.Ui(Sub()
                        If f IsNot Nothing Then f.Close()

@@ -4,12 +4,14 @@ Imports System.Net
 Public Class OnlineReadingTests
     ''' <summary>
     ''' An HD voice reads the starter text's two sentences through the online service stand-in (one
-    ''' MP3 per sentence, each played to its end) and the buttons return to idle after the last one.
+    ''' MP3 per sentence, each played to its end, its MCI device closed) and the buttons return to idle
+    ''' after the last one; a text of one sentence then asks the service for that sentence alone.
     ''' </summary>
     <Fact>
     Public Sub HdVoiceReadsEachSentenceFromTheServiceToTheEnd()
         Dim main As FrmMain = App.Main
         Dim service As New Service()
+        Dim text0 As String = App.Ui(Function() main.RchText.Text)
         Try
             Dim mp3s As Func(Of Integer) = Function()
                                                SyncLock service.Lines
@@ -26,8 +28,22 @@ Public Class OnlineReadingTests
             Assert.True(App.WaitFor(Function() mp3s() = 2 AndAlso main.PicRead.Visible, 40))
             Assert.Equal(2, mp3s())
             Assert.True(Directory.GetFiles(Path.Combine(g_MyDocument, "audiotemp"), "*.mp3").Length >= 2)
+            ' No clip's MCI device is left open once it has played.
+            Dim clips As Collections.ICollection = CType(GetType(winmm).GetField("_clips", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), Collections.ICollection)
+            Assert.Equal(0, clips.Count)
+            App.Ui(Sub()
+                       main.RchText.Text = "Just one sentence here."
+                       main.RchText.SelectionStart = 0
+                   End Sub)
+            App.Raise(main, "PicRead_Click")
+            Assert.True(App.WaitFor(Function() mp3s() = 3 AndAlso main.PicRead.Visible, 40))
+            Assert.False(App.WaitFor(Function() mp3s() > 3, 3))
         Finally
-            App.Ui(Sub() g_VoiceReaderflag = 0)
+            App.Ui(Sub()
+                       main.RchText.Text = text0
+                       bIsTextChanged = False
+                       g_VoiceReaderflag = 0
+                   End Sub)
             service.Dispose()
         End Try
     End Sub
