@@ -244,7 +244,7 @@ Partial Public Class FrmMain
             Else
                 DisNum = 9
             End If
-            ListView1.Items.Clear()
+            ListView1.Clear()
             ListView1.Columns.Add("单词", 200, HorizontalAlignment.Left)
             Dim n As Long
             For n = 0 To DisNum
@@ -354,6 +354,8 @@ Partial Public Class FrmMain
                         End If
                     Catch ex As Exception 'Save if current document is not untitled...
                     End Try
+                    ' A cancelled or failed save leaves the document changed, and it stays.
+                    If bIsTextChanged Then Exit Sub
                     m_Currentfile = ""
                     RchText.Text = ""
 
@@ -397,6 +399,7 @@ Partial Public Class FrmMain
             ' marked changed.
             bIsTextChanged = False '保存后，确定文档内容未更改。
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "DallaRix")
         End Try
     End Sub
     Public Sub SaveAsFile()
@@ -424,7 +427,7 @@ Partial Public Class FrmMain
 
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.OkOnly, "DallaRix")
         End Try
     End Sub
 
@@ -449,6 +452,8 @@ Partial Public Class FrmMain
                         End If
                     Catch ex As Exception 'Save if current document is not untitled...
                     End Try
+                    ' A cancelled or failed save leaves the document changed, and it stays open.
+                    If bIsTextChanged Then Exit Sub
                     ' The current path is remembered before the open dialog, whatever it turns out
                     ' to be after saving.
                     g_strLastDoc = m_Currentfile

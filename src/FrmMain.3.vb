@@ -47,10 +47,12 @@ Partial Public Class FrmMain
             g_oldreader = g_nSpeed
             g_oldreader = g_wReader
             ' Speech still running is stopped first. PicStop_Click sets isReading to False and
-            ' bIsManMadeEnd to True again, after the assignments above.
+            ' bIsManMadeEnd to True, so both are set again for the new reading.
             If m_bSpeaking Then
                 Call PicStop_Click(sender, e)
                 Application.DoEvents()
+                isReading = True
+                bIsManMadeEnd = False
             End If
             If g_VoiceReaderflag = 0 Then
                 Call OperationBtnState()
@@ -268,6 +270,8 @@ Partial Public Class FrmMain
                         Catch ex As Exception
 
                         End Try
+                        ' A cancelled or failed save keeps the main window open.
+                        If bIsTextChanged Then Exit Sub
 
                     ' Cancel leaves the main window open and skips the switch.
                     Case MsgBoxResult.Cancel
@@ -496,7 +500,7 @@ Partial Public Class FrmMain
                 Dim Hwndx As IntPtr = New IntPtr(GetForegroundWindow())
                 Dim strctemp As String = Space(GetWindowTextLength(Hwndx) + 1)
                 GetWindowText(Hwndx, strctemp, strctemp.Length)
-                If m_bHotkeyread And Not strctemp.Contains("[DallaRix]") Then
+                If Not strctemp.Contains("[DallaRix]") Then
                     Exit Sub
                 End If
             End If

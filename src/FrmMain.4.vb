@@ -16,10 +16,6 @@ Partial Public Class FrmMain
                     ' the caret are replaced by the chosen word.
                     RchText.SelectionStart = RchText.SelectionStart + 1 - Len(FString)
                     RchText.SelectionLength = Len(FString) - 1
-                    ' The partial word is deleted before the list entry is read. If that lookup
-                    ' throws, the Catch leaves the text with the word removed and nothing
-                    ' inserted.
-                    RchText.SelectedText = ""
                     ' Key 0 takes the tenth entry (index 9), so the keys map to the list in
                     ' keyboard-row order, 1 to 9 then 0.
                     If Keycode = 48 Then
@@ -29,6 +25,9 @@ Partial Public Class FrmMain
                         ' and index 2.
                         sWord = ClearWord(ListView1.Items(Val(Chr(Keycode)) - 1).Text)
                     End If
+                    ' The partial word is deleted only once the list entry is read. If that
+                    ' lookup throws, the Catch leaves the text as it was.
+                    RchText.SelectedText = ""
                     RchText.SelectedText = sWord
                     SelectWordStr1 = sWord
                     ' Collapsing the selection leaves the caret right after the inserted word, so
@@ -272,14 +271,14 @@ Partial Public Class FrmMain
     End Function
 
     ''' <summary>
-    ''' The highlighted menu item's index is used as the voice index into g_Reader, so the menu
+    ''' The clicked menu item's index is used as the voice index into g_Reader, so the menu
     ''' items must stay in the same order as g_Reader.
     ''' </summary>
     Private Sub ContextMenuStrip1_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip1.ItemClicked
         Dim j As Integer
         Dim i As Integer
-        For i = 0 To ContextMenuStrip1.Items.Count
-            If ContextMenuStrip1.Items.Item(i).Selected = True Then
+        For i = 0 To ContextMenuStrip1.Items.Count - 1
+            If ContextMenuStrip1.Items.Item(i) Is e.ClickedItem Then
                 j = i
                 Exit For
             Else
@@ -299,7 +298,7 @@ Partial Public Class FrmMain
         lastreader = g_nReader
         Dim itemclickonce As ToolStripMenuItem
         itemclickonce = ContextMenuStrip1.Items(g_nReader)
-        itemclickonce.Checked = False
+        itemclickonce.Checked = True
     End Sub
 
     ''' <summary>
@@ -329,10 +328,11 @@ Partial Public Class FrmMain
             End If
 
             UndoValue = UNDO
-            ' When UNDO is 1, this change is reverted once and UNDO goes back to 0.
+            ' When UNDO is 1, this change is reverted once: UNDO goes back to 0 before the undo
+            ' raises TextChanged again.
             If UndoValue = 1 Then
-                RchText.Undo()
                 UNDO = 0
+                RchText.Undo()
             End If
 
         Catch ex As Exception

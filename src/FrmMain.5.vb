@@ -63,9 +63,9 @@ Partial Public Class FrmMain
         Dim cuit As System.Windows.Forms.ToolStripMenuItem
 
         its = ContextMenuStrip6.Items.Count
-        ' Finds the clicked item by its highlighted state, not by e.ClickedItem.
-        For i = 0 To ContextMenuStrip6.Items.Count
-            If ContextMenuStrip6.Items(i).Selected = True Then
+        ' Finds the clicked item's index.
+        For i = 0 To ContextMenuStrip6.Items.Count - 1
+            If ContextMenuStrip6.Items(i) Is e.ClickedItem Then
                 sel = i
                 Exit For
             End If
@@ -401,7 +401,7 @@ Partial Public Class FrmMain
 
                     Dim aResultToolStryp As ToolStripMenuItem
 
-                    aResultToolStryp = CMS_readers.Items(j)
+                    aResultToolStryp = CMS_readers.Items(g_nReader)
                     aResultToolStryp.Checked = True
 
                     frmlogin.ShowDialog()
@@ -503,11 +503,10 @@ Partial Public Class FrmMain
 
             PanelVoice.Visible = False
             g_VoiceReaderflag = 1
-            ' Indexes g_Reader with CMBnetvoice's position, which holds only while g_Reader was
-            ' last built by CMBlang_SelectedIndexChanged. A language menu pick rebuilds g_Reader
-            ' for CMS_readers instead.
-            lblReader.Text = g_Reader(CMBnetvoice.SelectedIndex).ShowName
-            g_wReader = g_Reader(CMBnetvoice.SelectedIndex).Key
+            ' Takes the voice from CMBlang's language, as CMBlang_SelectedIndexChanged listed it:
+            ' a language menu pick may since have rebuilt g_Reader for CMS_readers.
+            lblReader.Text = CMBnetvoice.Text
+            g_wReader = new_arrayVoice(CMBlang.SelectedIndex).arrayVoice(CMBnetvoice.SelectedIndex).voiceindex
 
             ' Remembered so CMBlang_SelectedIndexChanged can restore this voice when the same
             ' language is selected again.

@@ -247,6 +247,11 @@ Partial Public Class FrmMain
                             Catch ex As Exception
 
                             End Try
+                            ' A cancelled or failed save keeps the form open.
+                            If bIsTextChanged Then
+                                e.Cancel = True
+                                Return
+                            End If
                         Case MsgBoxResult.No
 
                         Case MsgBoxResult.Cancel
@@ -303,10 +308,12 @@ Partial Public Class FrmMain
             Dim x As Integer = 0
             While x <= Width - 1
                 LineColor = Picture.GetPixel(x, y)
-                ' A transparent pixel or the row's last pixel closes an open run.
+                ' A transparent pixel or the row's last pixel closes an open run; a last pixel
+                ' that is not transparent is in the run, or starts one of its own.
                 If LineColor = TransparentColor OrElse x = Width - 1 Then
+                    If inRect AndAlso LineColor <> TransparentColor Then rect.X = x : rect.Y = y : inRect = False
                     If Not inRect Then
-                        rect.Width = x - rect.X
+                        rect.Width = x - rect.X + If(LineColor = TransparentColor, 0, 1)
                         myRegion.Union(rect)
                     End If
                 Else

@@ -113,6 +113,32 @@ Public Class DocumentTests
         End Try
     End Sub
 
+    ''' <summary>New and Open answered Yes to saving: a save that fails or is cancelled keeps the text.</summary>
+    <Fact>
+    Public Sub NewAndOpenKeepTheTextWhenItsSaveFailsOrIsCancelled()
+        Dim text0 As String = App.Ui(Function() App.Main.RchText.Text), file0 As String = m_Currentfile
+        Dim gone As String = Path.Combine(Dir, "no-such-folder", "notes.txt")
+        Try
+            For Each f As String In {gone, ""}
+                App.Ui(Sub()
+                           App.Main.RchText.Text = "Unsaved words."
+                           m_Currentfile = f
+                           bIsTextChanged = True
+                       End Sub)
+                Click(App.Main, If(f = "", "PictureBox2_Click", "PictureBox3_Click"))
+                Assert.Equal("MessageBoxForm", Answer(Sub(d) d.DialogResult = DialogResult.Yes))
+                ' The error of the failed save, or the Save As dialog, cancelled.
+                Answer(Sub(d) d.DialogResult = If(f = "", DialogResult.Cancel, DialogResult.OK))
+                Assert.False(App.WaitFor(Function() Application.OpenForms.OfType(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible), 2))
+                Assert.Equal("Unsaved words.", App.Ui(Function() App.Main.RchText.Text))
+                Assert.Equal(f, m_Currentfile)
+                Assert.True(bIsTextChanged)
+            Next
+        Finally
+            Restore(text0, file0)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub FindSelectsTheMatchAndReplaceAllReplacesEach()
         Dim text0 As String = App.Ui(Function() App.Main.RchText.Text)
