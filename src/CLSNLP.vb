@@ -202,17 +202,21 @@ Public Class CLSNLP
                 Next i
                 If writeColor Then
                     strSentence = Trim(str.Substring(m_StartPos, m_EndPos - m_StartPos)).Replace(vbCr, "")
-                    strSentence = Trim(str.Substring(m_StartPos, m_EndPos - m_StartPos)).Replace(vbLf, "")
+                    strSentence = strSentence.Replace(vbLf, "")
                 Else
                     strSentence = Trim(str.Substring(LastlstReadStart, LastlstReadEnd - LastlstReadStart)).Replace(vbCr, "")
-                    strSentence = Trim(str.Substring(LastlstReadStart, LastlstReadEnd - LastlstReadStart)).Replace(vbLf, "")
+                    strSentence = strSentence.Replace(vbLf, "")
                 End If
 
 
                 ' A piece that is only whitespace is skipped: the range moves on to the following
                 ' boundary, or to the text end.
                 If Trim(strSentence) = "" Then
-                    m_StartPos = g_Posinfo(i)
+                    If writeColor Then
+                        m_StartPos = g_Posinfo(i)
+                    Else
+                        LastlstReadStart = g_Posinfo(i)
+                    End If
                     If (i < g_Posinfo.Length - 1) Then
                         If writeColor Then
                             m_EndPos = g_Posinfo(i + 1)
@@ -231,6 +235,12 @@ Public Class CLSNLP
                 ' Runs such as "?!" or "..." count once: a mark whose left neighbour is also a
                 ' mark is passed over, so the end lands on the first mark of the run. Decimal
                 ' points and listed abbreviations never end a sentence.
+                ' Without writeColor the search still runs on m_StartPos/m_EndPos; their values
+                ' are kept here and put back once the range is found.
+                If Not writeColor Then
+                    LastlstReadStart = m_StartPos
+                    LastlstReadEnd = m_EndPos
+                End If
                 For i = nPos To 1 Step -1
 
                     If InStr(".!?", rch.Text.Substring(i - 1, 1)) Then
@@ -277,7 +287,8 @@ Public Class CLSNLP
                                 ' A sentence of only whitespace is stepped over by searching again
                                 ' from the earlier mark.
                                 If IsStringUnreadable(rch.Text.Substring(j, m_EndPos - j)) Then
-                                    Return nowStr(rch, j, "Forward")
+                                    If Not writeColor Then m_EndPos = LastlstReadEnd
+                                    Return nowStr(rch, j, "Forward", writeColor)
                                 End If
 
                                 ' The start is the first character after the mark that is not a
@@ -306,13 +317,21 @@ continuefor:
 afterfirstfor:
         If writeColor Then
             GetColor(rch)
+        ElseIf Forward_or_Backward = "Forward" Then
+            ' The range found moves to LastlstReadStart/LastlstReadEnd and the kept values return.
+            i = m_StartPos
+            j = m_EndPos
+            m_StartPos = LastlstReadStart
+            m_EndPos = LastlstReadEnd
+            LastlstReadStart = i
+            LastlstReadEnd = j
         End If
         If writeColor Then
             ' Mid is 1-based, hence the +1; its length end-start leaves out the character at
             ' m_EndPos.
             nowStr = Mid(rch.Text, m_StartPos + 1, m_EndPos - m_StartPos)
         Else
-            ' LastlstReadEnd stays 0 when no end was found, and the result is then empty.
+            ' LastlstReadEnd stays 0 when Backward found no end, and the result is then empty.
             If LastlstReadEnd = 0 Then
                 nowStr = ""
             Else
@@ -1035,12 +1054,12 @@ afterfirstfor:
         Dim ParaInfo() As String = Sd.SentenceDetect(str)
 
         g_Posinfo_total = g_Posinfo.Length - 1
-        If g_Posinfo.Length = 0 Then
+        If g_Posinfo.Length = 0 And _strReadBy <> "paragraph" Then
             m_EndPos = nLen
             NowDuan = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
             Exit Function
         End If
-        If g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
+        If g_Posinfo.Length = 0 OrElse g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
 
             ReDim Preserve g_Posinfo(g_Posinfo_total + 1)
             g_Posinfo(g_Posinfo_total + 1) = str.Length
@@ -1064,7 +1083,7 @@ afterfirstfor:
                     End If
                 Next i
                 strSentence = Trim(str.Substring(m_StartPos, m_EndPos - m_StartPos)).Replace(vbCr, "")
-                strSentence = Trim(str.Substring(m_StartPos, m_EndPos - m_StartPos)).Replace(vbLf, "")
+                strSentence = strSentence.Replace(vbLf, "")
 
 
                 If Trim(strSentence) = "" Then
@@ -1127,7 +1146,7 @@ parend:
             ' '' to find the paragraph end 
             g_Posinfo = Sd.SentencePositionDetect(str)
             g_Posinfo_total = g_Posinfo.Length - 1
-            If g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
+            If g_Posinfo.Length = 0 OrElse g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
 
                 ReDim Preserve g_Posinfo(g_Posinfo_total + 1)
                 g_Posinfo(g_Posinfo_total + 1) = str.Length
@@ -1140,8 +1159,8 @@ parend:
                             m_StartPos = 0
                             Return Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
                         End If
-                        For i = 0 To g_Posinfo.Length
-                            If Pos < g_Posinfo(i) Then
+                        For i = 0 To g_Posinfo.Length - 1
+                            If Pos < g_Posinfo(i) Or i = g_Posinfo.Length - 1 Then
                                 If i = 0 Then
                                     m_StartPos = 0
                                     Return Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
@@ -1232,8 +1251,8 @@ next1:
                 End If
 
 
-                For i = 0 To g_Posinfo.Length
-                    If Pos < g_Posinfo(i) Then
+                For i = 0 To g_Posinfo.Length - 1
+                    If Pos < g_Posinfo(i) Or i = g_Posinfo.Length - 1 Then
                         If i = 0 Then
                             m_StartPos = 0
                         Else
@@ -1294,7 +1313,7 @@ next1:
             g_Posinfo = Sd.SentencePositionDetect(str)
             g_Posinfo_total = g_Posinfo.Length - 1
 
-            If g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
+            If g_Posinfo.Length = 0 OrElse g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
 
                 ReDim Preserve g_Posinfo(g_Posinfo_total + 1)
                 g_Posinfo(g_Posinfo_total + 1) = str.Length
@@ -1430,7 +1449,7 @@ next1:
 
     End Function
 
-    Public Function PrevSen(ByVal rch As RichTextBox, ByVal Pos As Long) As Boolean
+    Public Function PrevSen(ByVal rch As RichTextBox, ByVal Pos As Long) As String
         Dim nPos As Integer, i As Integer
 
         If Pos > rch.TextLength Or Pos < 0 Then
@@ -1445,7 +1464,7 @@ next1:
 
 
         If rch.SelectionStart = 0 Then
-            Return CType("", Boolean)
+            Return ""
         End If
 
 
@@ -1491,13 +1510,13 @@ next2:
 continue1:
                     Next i
                     m_StartPos = 0
-                    Return CType("", Boolean)
+                    Return ""
                 End If
 continue2:
             Next nPos
         Catch ex As Exception
         End Try
-        Return CType("", Boolean)
+        Return ""
     End Function
 
     ''' <summary>
@@ -1718,8 +1737,8 @@ noneexit:
     End Function
 
     ''' <summary>
-    ''' The word is bounded only by LF, space and tab. Nothing comes back when pos sits on one of
-    ''' these with no word before it.
+    ''' The word starts after LF, space or tab and ends at one of these or CR. Nothing comes back
+    ''' when pos sits on one of these with no word before it.
     ''' </summary>
     Private Function GetNearestWord(ByVal pos As Integer, ByVal text As String) As String
 
@@ -1755,7 +1774,7 @@ noneexit:
 
             End If
 
-            If text.Substring(i, 1) = ChrW(10) Or text.Substring(i, 1) = ChrW(32) Or text.Substring(i, 1) = ChrW(9) Then
+            If text.Substring(i, 1) = ChrW(10) Or text.Substring(i, 1) = ChrW(13) Or text.Substring(i, 1) = ChrW(32) Or text.Substring(i, 1) = ChrW(9) Then
                 currEndPos = i
 
                 Exit For

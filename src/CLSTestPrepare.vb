@@ -58,8 +58,8 @@ Public Class CLSTestPrepare
     End Function
 
     ''' <summary>
-    ''' Words end at a space, line feed or tab, so a carriage return stays part of the word. For "at
-    ''' 5 p.m. now" with pos on the second point, this returns "p.m.".
+    ''' Words start after a space, line feed or tab and end at one of these or a carriage return. For
+    ''' "at 5 p.m. now" with pos on the second point, this returns "p.m.".
     ''' </summary>
     Private Function GetNearestWord(ByVal pos As Integer, ByVal text As String) As String
         On Error Resume Next
@@ -80,7 +80,7 @@ Public Class CLSTestPrepare
             If j = text.Length Then
                 [end] = text.Length
                 Exit For
-            ElseIf text.Substring(j, 1) = vbLf Or text.Substring(j, 1) = " " Or text.Substring(j, 1) = vbTab Then
+            ElseIf text.Substring(j, 1) = vbLf Or text.Substring(j, 1) = vbCr Or text.Substring(j, 1) = " " Or text.Substring(j, 1) = vbTab Then
                 [end] = j
                 Exit For
             End If

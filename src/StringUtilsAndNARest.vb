@@ -95,10 +95,10 @@ Public Class StringUtils
     Private Shared DefaultWordSeps() As String = {" ", vbTab, vbLf, vbCr}
     Public Shared Function GetCursorSentence(ByRef cursorPos As Long, _
      ByVal text As String, ByVal omitList() As String, ByVal senSeps As String()) As String
-        On Error Resume Next
         If cursorPos > text.Length Or cursorPos < 0 Then
             Throw New System.ArgumentOutOfRangeException("cursorPos")
         End If
+        On Error Resume Next
 
         Dim stextLen As Integer = text.Length
         Dim StartPos As Long = 0
