@@ -17,7 +17,9 @@ Public Module App
         ui.SetApartmentState(ApartmentState.STA)
         ui.IsBackground = True
         ui.Start()
-        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().Any(Function(f) f.Visible), 60)
+        ' Shown and the start's last step (the clipboard baseline) done: while the start shows the
+        ' window it may run a test's call.
+        WaitFor(Function() Application.OpenForms.OfType(Of FrmMain)().Any(Function(f) f.Visible) AndAlso DrareZo.My.Forms.frmsystem.LastClipboardText IsNot Nothing, 60)
         Return True
     End Function
 
