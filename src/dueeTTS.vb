@@ -100,7 +100,6 @@ Public Class dueeTTS
         requestStc.isFirstUserTokenError = True
         requestStc.isFirstBuzyError = True
         requestStc._wc = Nothing
-        requestStc.timeLock = New ManualResetEvent(False)
         requestStc.timeOutms = timeoutms
 
         startRequest(requestStc)
