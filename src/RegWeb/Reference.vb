@@ -551,4 +551,33 @@ Namespace RegWeb
         End Property
     End Class
     
+    
+    ''' <summary>
+    ''' Each handler receives the completion arguments of its matching asynchronous registration
+    ''' call. Read Result only after checking Error and Cancelled.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub regCompletedEventHandler(ByVal sender As Object, ByVal e As regCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub RegLogoutCompletedEventHandler(ByVal sender As Object, ByVal e As RegLogoutCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub gettimeleftCompletedEventHandler(ByVal sender As Object, ByVal e As gettimeleftCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub isexpiredCompletedEventHandler(ByVal sender As Object, ByVal e As isexpiredCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub CheckRegCompletedEventHandler(ByVal sender As Object, ByVal e As CheckRegCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetSNCompletedEventHandler(ByVal sender As Object, ByVal e As GetSNCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetOCRRegCompletedEventHandler(ByVal sender As Object, ByVal e As GetOCRRegCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetBlacklistCompletedEventHandler(ByVal sender As Object, ByVal e As GetBlacklistCompletedEventArgs)
+    
 End Namespace

@@ -378,4 +378,24 @@ Namespace navcode
         End Property
     End Class
     
+    
+    ''' <summary>
+    ''' Callback signatures for the asynchronous promotion and use-time calls, one per service
+    ''' operation.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub HelloWorldCompletedEventHandler(ByVal sender As Object, ByVal e As HelloWorldCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub PCUseTimeUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As PCUseTimeUpdateCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub PCNewUseTimeUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As PCNewUseTimeUpdateCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetLatestPromotionCompletedEventHandler(ByVal sender As Object, ByVal e As GetLatestPromotionCompletedEventArgs)
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
+    Public Delegate Sub GetAllPromotionsCompletedEventHandler(ByVal sender As Object, ByVal e As GetAllPromotionsCompletedEventArgs)
+    
 End Namespace

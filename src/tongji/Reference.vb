@@ -8,61 +8,6 @@ Imports System.Web.Services
 Imports System.Web.Services.Protocols
 Imports System.Xml.Serialization
 
-Namespace RegWeb
-    
-    ''' <summary>
-    ''' Each handler receives the completion arguments of its matching asynchronous registration
-    ''' call. Read Result only after checking Error and Cancelled.
-    ''' </summary>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub regCompletedEventHandler(ByVal sender As Object, ByVal e As regCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub RegLogoutCompletedEventHandler(ByVal sender As Object, ByVal e As RegLogoutCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub gettimeleftCompletedEventHandler(ByVal sender As Object, ByVal e As gettimeleftCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub isexpiredCompletedEventHandler(ByVal sender As Object, ByVal e As isexpiredCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub CheckRegCompletedEventHandler(ByVal sender As Object, ByVal e As CheckRegCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub GetSNCompletedEventHandler(ByVal sender As Object, ByVal e As GetSNCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub GetOCRRegCompletedEventHandler(ByVal sender As Object, ByVal e As GetOCRRegCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub GetBlacklistCompletedEventHandler(ByVal sender As Object, ByVal e As GetBlacklistCompletedEventArgs)
-    
-End Namespace
-
-Namespace navcode
-    
-    ''' <summary>
-    ''' Callback signatures for the asynchronous promotion and use-time calls, one per service
-    ''' operation.
-    ''' </summary>
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub HelloWorldCompletedEventHandler(ByVal sender As Object, ByVal e As HelloWorldCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub PCUseTimeUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As PCUseTimeUpdateCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub PCNewUseTimeUpdateCompletedEventHandler(ByVal sender As Object, ByVal e As PCNewUseTimeUpdateCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub GetLatestPromotionCompletedEventHandler(ByVal sender As Object, ByVal e As GetLatestPromotionCompletedEventArgs)
-    
-    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1")>  _
-    Public Delegate Sub GetAllPromotionsCompletedEventHandler(ByVal sender As Object, ByVal e As GetAllPromotionsCompletedEventArgs)
-    
-End Namespace
-
 Namespace tongji
     
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.1"),  _
