@@ -20,7 +20,7 @@ Public Class CLSNLP
         Public Lg As Integer
     End Structure
     Private WordCommonAbb() As String
-    Private SenSeperations() As String
+    Private SenSeparators() As String
     Public WordReplace() As WordPair
     Private SourceStrArray() As String
     Private ReplacedStrArray() As String
@@ -477,7 +477,7 @@ afterfirstfor:
             LoadWordCommonXml()
         End If
 
-        If SenSeperations Is Nothing Then
+        If SenSeparators Is Nothing Then
             LoadSenSepXml()
         End If
         Dim nullStr As Long
@@ -499,7 +499,7 @@ afterfirstfor:
         ' stops at the text end, on a Nothing sentence or at -1. nullStr counts the sentences
         ' found.
         While True
-            cursorSen = GetCursorSentence(CurrSenPos, StrSen, omitList, SenSeperations)
+            cursorSen = GetCursorSentence(CurrSenPos, StrSen, omitList, SenSeparators)
             If cursorSen IsNot Nothing Then
                 ReDim Preserve sentenceList(nullStr)
                 sentenceList(nullStr) = cursorSen
@@ -1885,15 +1885,15 @@ noneexit:
         XmlDoc.Load(_AppPath & "\SS.xml")
         XmlMain = XmlDoc.ChildNodes.Item(0)
         If XmlMain.ChildNodes.Count = 0 Then
-            SenSeperations = Nothing
+            SenSeparators = Nothing
         Else
 
             For j As Integer = 0 To XmlMain.ChildNodes.Count - 1
 
-                ReDim Preserve SenSeperations(j)
+                ReDim Preserve SenSeparators(j)
                 ' Each entry is compared against single characters, so an entry longer than one
                 ' character never matches.
-                SenSeperations(j) = XmlMain.ChildNodes.Item(j).InnerText
+                SenSeparators(j) = XmlMain.ChildNodes.Item(j).InnerText
 
             Next
 
