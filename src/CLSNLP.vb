@@ -480,7 +480,7 @@ afterfirstfor:
         If SenSeparators Is Nothing Then
             LoadSenSepXml()
         End If
-        Dim nullStr As Long
+        Dim sentenceCount As Long
         Dim CurrSenPos As Long, Num As Long
         Dim cursorSen As String
         Dim sentenceList() As String
@@ -496,14 +496,14 @@ afterfirstfor:
 
         sentenceList = Nothing
         ' CurrSenPos starts at 0 and is moved to each sentence end by GetCursorSentence; the loop
-        ' stops at the text end, on a Nothing sentence or at -1. nullStr counts the sentences
+        ' stops at the text end, on a Nothing sentence or at -1. sentenceCount counts the sentences
         ' found.
         While True
             cursorSen = GetCursorSentence(CurrSenPos, StrSen, omitList, SenSeparators)
             If cursorSen IsNot Nothing Then
-                ReDim Preserve sentenceList(nullStr)
-                sentenceList(nullStr) = cursorSen
-                nullStr += 1
+                ReDim Preserve sentenceList(sentenceCount)
+                sentenceList(sentenceCount) = cursorSen
+                sentenceCount += 1
                 If CurrSenPos = StrSen.Length Then Exit While
 
             Else
