@@ -992,24 +992,24 @@ afterfirstfor:
         ' it starts the text), and the character after is one of those or a period (or it ends the
         ' text). Example: "Dr" in "Dr. Who" passes; "Dr" inside "ADr" does not.
         On Error Resume Next
-        Dim 停顿 As String() = {" ", ChrW(9), ChrW(10), ChrW(13), "?", "!", ";", ":", ","}
-        Dim 停顿1 As String() = CType(停顿.Clone(), String())
-        Dim 停顿2 As String() = CType(停顿.Clone(), String())
+        Dim pauseSepList As String() = {" ", ChrW(9), ChrW(10), ChrW(13), "?", "!", ";", ":", ","}
+        Dim prevSepList As String() = CType(pauseSepList.Clone(), String())
+        Dim nextSepList As String() = CType(pauseSepList.Clone(), String())
 
-        ReDim Preserve 停顿2(停顿2.Length)
-        停顿2(停顿2.Length - 1) = "."
+        ReDim Preserve nextSepList(nextSepList.Length)
+        nextSepList(nextSepList.Length - 1) = "."
         Dim i As Integer, j As Integer
 
         If pos > 1 Then
 
-            For i = 0 To 停顿1.Length - 1
+            For i = 0 To prevSepList.Length - 1
 
-                If Mid(text, pos - 1, 1) = 停顿1(i) Then Exit For
+                If Mid(text, pos - 1, 1) = prevSepList(i) Then Exit For
 
             Next
 
             ' The loop leaves i equal to the array length only when no separator matched.
-            If i = 停顿1.Length Then Return False
+            If i = prevSepList.Length Then Return False
 
         End If
 
@@ -1017,13 +1017,13 @@ afterfirstfor:
         ' accepted.
         If pos + word.Length - 1 < text.Length Then
 
-            For j = 0 To 停顿2.Length - 1
+            For j = 0 To nextSepList.Length - 1
 
-                If Mid(text, pos + word.Length, 1) = 停顿2(j) Then Exit For
+                If Mid(text, pos + word.Length, 1) = nextSepList(j) Then Exit For
 
             Next
 
-            If j = 停顿2.Length Then Return False
+            If j = nextSepList.Length Then Return False
 
         End If
 
