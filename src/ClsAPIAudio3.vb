@@ -879,7 +879,7 @@ Public Class ClsAPIAudio3
     ''' 获取当前位置
     ''' </summary>
     Public Function RecReplay_GetPosition() As Integer
-        Return CInt(GetPosition(RecordPlayAlias))
+        Return GetPosition(RecordPlayAlias)
     End Function
 
     ''' <summary>
@@ -988,7 +988,7 @@ Public Class ClsAPIAudio3
     ''' 获取当前位置
     ''' </summary>
     Public Function Audio_GetPosition() As Integer
-        Return CInt(GetPosition(AudioPlayAlias))
+        Return GetPosition(AudioPlayAlias)
     End Function
 
     ''' <summary>
@@ -1095,7 +1095,7 @@ Public Class ClsAPIAudio3
     ''' 获取当前位置
     ''' </summary>
     Public Function BgAudio_GetPosition() As Integer
-        Return CInt(GetPosition(BgAudioPlayAlias))
+        Return GetPosition(BgAudioPlayAlias)
     End Function
 
     ''' <summary>
