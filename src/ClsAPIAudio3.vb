@@ -20,21 +20,21 @@ Public Class ClsAPIAudio3
     Public Event RecReplay_OnPlayResume()
     Public Event RecReplay_OnPlayPause()
     Public Event RecReplay_OnSetPositionCompleted()
-    Public Event RecReplay_OnVolumnChanged()
+    Public Event RecReplay_OnVolumeChanged()
     Public Event RecReplay_OnPlayCompleted()
 
     Public Event Audio_OnPlayStart()
     Public Event Audio_OnPlayResume()
     Public Event Audio_OnPlayPause()
     Public Event Audio_OnSetPositionCompleted()
-    Public Event Audio_OnVolumnChanged()
+    Public Event Audio_OnVolumeChanged()
     Public Event Audio_OnPlayCompleted()
 
     Public Event BgAudio_OnPlayStart()
     Public Event BgAudio_OnPlayResume()
     Public Event BgAudio_OnPlayPause()
     Public Event BgAudio_OnSetPositionCompleted()
-    Public Event BgAudio_OnVolumnChanged()
+    Public Event BgAudio_OnVolumeChanged()
     Public Event BgAudio_OnPlayCompleted()
 
 #End Region
@@ -184,7 +184,7 @@ Public Class ClsAPIAudio3
             Dim ReturnString As String
             ' The MCI result is not checked. This returns True whenever the call does not throw,
             ' and the wrapper changes its state and raises its event on that basis. The same holds
-            ' for ResumePlay, EndPlay, SetVolumn and SetPosition.
+            ' for ResumePlay, EndPlay, SetVolume and SetPosition.
             Command = "pause " & PlayerAlias & " "
             ReturnString = ""
             mciSendString(Command, ReturnString, 0, 0)
@@ -242,20 +242,20 @@ Public Class ClsAPIAudio3
     ''' <summary>
     ''' 设置音量
     ''' </summary>
-    Private Function SetVolumn(ByVal PlayerAlias As String, ByVal Volumn As Integer) As Boolean
+    Private Function SetVolume(ByVal PlayerAlias As String, ByVal Volume As Integer) As Boolean
         Try
             ' The caller's value is multiplied by ten before it is sent, e.g. 75 becomes volume
             ' 750.
-            Volumn = Volumn * 10
+            Volume = Volume * 10
             Dim Command As String
             Dim ReturnString As String
 
-            Command = "setaudio " & PlayerAlias & " volume to " & Volumn
+            Command = "setaudio " & PlayerAlias & " volume to " & Volume
             ReturnString = ""
             mciSendString(Command, ReturnString, 0, 0)
             Return True
         Catch ex As Exception
-            SetVolumn = False
+            SetVolume = False
             LastErr = ex.Message
             Return False
         End Try
@@ -851,9 +851,9 @@ Public Class ClsAPIAudio3
     ''' <summary>
     ''' 设置音量
     ''' </summary>
-    Public Sub RecReplay_SetVolumn(ByVal Volumn As Integer)
-        If SetVolumn(RecordPlayAlias, Volumn) = True Then
-            RaiseEvent RecReplay_OnVolumnChanged()
+    Public Sub RecReplay_SetVolume(ByVal Volume As Integer)
+        If SetVolume(RecordPlayAlias, Volume) = True Then
+            RaiseEvent RecReplay_OnVolumeChanged()
             Return
         End If
     End Sub
@@ -960,9 +960,9 @@ Public Class ClsAPIAudio3
     ''' <summary>
     ''' 设置音量
     ''' </summary>
-    Public Sub Audio_SetVolumn(ByVal Volumn As Integer)
-        If SetVolumn(AudioPlayAlias, Volumn) = True Then
-            RaiseEvent Audio_OnVolumnChanged()
+    Public Sub Audio_SetVolume(ByVal Volume As Integer)
+        If SetVolume(AudioPlayAlias, Volume) = True Then
+            RaiseEvent Audio_OnVolumeChanged()
             Return
         End If
     End Sub
@@ -1067,9 +1067,9 @@ Public Class ClsAPIAudio3
     ''' <summary>
     ''' 设置音量
     ''' </summary>
-    Public Sub BgAudio_SetVolumn(ByVal Volumn As Integer)
-        If SetVolumn(BgAudioPlayAlias, Volumn) = True Then
-            RaiseEvent BgAudio_OnVolumnChanged()
+    Public Sub BgAudio_SetVolume(ByVal Volume As Integer)
+        If SetVolume(BgAudioPlayAlias, Volume) = True Then
+            RaiseEvent BgAudio_OnVolumeChanged()
             Return
         End If
     End Sub
