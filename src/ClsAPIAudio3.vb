@@ -479,13 +479,13 @@ Public Class ClsAPIAudio3
     End Function
 #End Region
 
-#Region "ReccordMethods"
+#Region "RecordMethods"
     ''' <summary>
     ''' 初始化录音器
     ''' </summary>
-    Public Function InitReccord(Optional ByVal AudioFormat As String = "SAFT48kHz16BitMono") As Boolean
+    Public Function InitRecord(Optional ByVal AudioFormat As String = "SAFT48kHz16BitMono") As Boolean
         Try
-            InitReccord = True
+            InitRecord = True
             Dim ReturnString As String
             Dim Command As String
             Dim re As Integer
@@ -507,12 +507,12 @@ Public Class ClsAPIAudio3
                     Dim ErrInfo As String = Space(65536)
                     mciGetErrorString(re, ErrInfo, 65536)
                     LastErr = ErrInfo
-                    InitReccord = False
+                    InitRecord = False
                     ' When the retried open also fails, the result is that of a fresh call with
                     ' the 48 kHz 16-bit mono format, unless that format was the one asked for.
                     ' LastErr keeps the open error unless that call overwrites it.
-                    If AudioFormat <> "SAFT48kHz16BitMono" Then InitReccord = InitReccord("SAFT48kHz16BitMono")
-                    Return InitReccord
+                    If AudioFormat <> "SAFT48kHz16BitMono" Then InitRecord = InitRecord("SAFT48kHz16BitMono")
+                    Return InitRecord
                 End If
             End If
 
@@ -541,24 +541,24 @@ Public Class ClsAPIAudio3
                 Dim ErrInfo As String = Space(65536)
                 mciGetErrorString(re, ErrInfo, 65536)
                 LastErr = ErrInfo
-                InitReccord = False
-                Return InitReccord
+                InitRecord = False
+                Return InitRecord
             End If
 
-            Return InitReccord
+            Return InitRecord
 
         Catch ex As Exception
             LastErr = ex.Message
-            InitReccord = False
-            Return InitReccord
+            InitRecord = False
+            Return InitRecord
         End Try
     End Function
     ''' <summary>
     ''' 初始化录音器
     ''' </summary>
-    Public Function InitReccord(ByVal Samplespersec As Integer, Optional ByVal Bitspersample As Integer = 16, Optional ByVal Channels As Integer = 1) As Boolean
+    Public Function InitRecord(ByVal Samplespersec As Integer, Optional ByVal Bitspersample As Integer = 16, Optional ByVal Channels As Integer = 1) As Boolean
         Try
-            InitReccord = True
+            InitRecord = True
             Dim ReturnString As String
             Dim Command As String
             Dim re As Integer
@@ -580,11 +580,11 @@ Public Class ClsAPIAudio3
                     Dim ErrInfo As String = Space(65536)
                     mciGetErrorString(re, ErrInfo, 65536)
                     LastErr = ErrInfo
-                    InitReccord = False
+                    InitRecord = False
                     ' This fallback uses the named 48 kHz 16-bit mono format, so the requested
                     ' rate, bit depth and channel count are not applied.
-                    InitReccord = InitReccord("SAFT48kHz16BitMono")
-                    Return InitReccord
+                    InitRecord = InitRecord("SAFT48kHz16BitMono")
+                    Return InitRecord
                 End If
             End If
 
@@ -612,30 +612,30 @@ Public Class ClsAPIAudio3
                 Dim ErrInfo As String = Space(65536)
                 mciGetErrorString(re, ErrInfo, 65536)
                 LastErr = ErrInfo
-                InitReccord = False
-                Return InitReccord
+                InitRecord = False
+                Return InitRecord
             End If
 
-            Return InitReccord
+            Return InitRecord
 
         Catch ex As Exception
             LastErr = ex.Message
-            InitReccord = False
-            Return InitReccord
+            InitRecord = False
+            Return InitRecord
         End Try
     End Function
 
     ''' <summary>
     ''' 开始录音
     ''' </summary>
-    Public Function StartReccord() As Boolean
+    Public Function StartRecord() As Boolean
         Dim ReturnString As String
         Dim Command As String
         Dim re As Integer
         Command = "record Recorder "
         ReturnString = ""
         re = mciSendString(Command, ReturnString, 0, 0)
-        ' Any failed record, pause or resume stops and closes the Recorder alias. InitReccord must
+        ' Any failed record, pause or resume stops and closes the Recorder alias. InitRecord must
         ' run again before recording can continue.
         If re <> 0 Then
             ReturnString = "stop Recorder "
@@ -647,18 +647,18 @@ Public Class ClsAPIAudio3
             Dim ErrInfo As String = Space(65536)
             mciGetErrorString(re, ErrInfo, 65536)
             LastErr = ErrInfo
-            StartReccord = False
-            Return StartReccord
+            StartRecord = False
+            Return StartRecord
         Else
-            StartReccord = True
-            Return StartReccord
+            StartRecord = True
+            Return StartRecord
         End If
     End Function
 
     ''' <summary>
     ''' 暂停录音
     ''' </summary>
-    Public Function PauseReccord() As Boolean
+    Public Function PauseRecord() As Boolean
         Dim ReturnString As String
         Dim Command As String
         Dim re As Integer
@@ -675,18 +675,18 @@ Public Class ClsAPIAudio3
             Dim ErrInfo As String = Space(65536)
             mciGetErrorString(re, ErrInfo, 65536)
             LastErr = ErrInfo
-            PauseReccord = False
-            Return PauseReccord
+            PauseRecord = False
+            Return PauseRecord
         Else
-            PauseReccord = True
-            Return PauseReccord
+            PauseRecord = True
+            Return PauseRecord
         End If
     End Function
 
     ''' <summary>
     ''' 恢复录音
     ''' </summary>
-    Public Function ResumeReccord() As Boolean
+    Public Function ResumeRecord() As Boolean
         Dim ReturnString As String
         Dim Command As String
         Dim re As Integer
@@ -703,18 +703,18 @@ Public Class ClsAPIAudio3
             Dim ErrInfo As String = Space(65536)
             mciGetErrorString(re, ErrInfo, 65536)
             LastErr = ErrInfo
-            ResumeReccord = False
-            Return ResumeReccord
+            ResumeRecord = False
+            Return ResumeRecord
         Else
-            ResumeReccord = True
-            Return ResumeReccord
+            ResumeRecord = True
+            Return ResumeRecord
         End If
     End Function
 
     ''' <summary>
     ''' 结束录音
     ''' </summary>
-    Public Function EndReccord() As Boolean
+    Public Function EndRecord() As Boolean
         Dim ReturnString As String
         Dim Command As String
         Dim re As Integer
@@ -733,7 +733,7 @@ Public Class ClsAPIAudio3
             IO.File.Create(TempFileName).Close()
             TempRecordFileName = TempFileName
         End If
-        EndReccord = True
+        EndRecord = True
         TempFileName = GetMciFileName(TempFileName)
         ' "wait" makes the save finish before the stop and close below. The close comes only after
         ' the save, because the new recording exists only in the open device until it is saved.
@@ -750,36 +750,36 @@ Public Class ClsAPIAudio3
             Dim ErrInfo As String = Space(65536)
             mciGetErrorString(re, ErrInfo, 65536)
             LastErr = ErrInfo
-            EndReccord = False
-            Return EndReccord
+            EndRecord = False
+            Return EndRecord
         Else
             ' After a successful save the recorder is stopped and closed as well, so each
-            ' recording needs a new InitReccord.
+            ' recording needs a new InitRecord.
             ReturnString = "stop Recorder "
             Command = ""
             mciSendString(ReturnString, Command, 0, 0)
             ReturnString = "close Recorder "
             Command = ""
             mciSendString(ReturnString, Command, 0, 0)
-            EndReccord = True
-            Return EndReccord
+            EndRecord = True
+            Return EndRecord
         End If
     End Function
 
     ''' <summary>
     ''' 保存录音
     ''' </summary>
-    Public Function SaveReccord(ByVal FileName As String) As Boolean
-        SaveReccord = True
+    Public Function SaveRecord(ByVal FileName As String) As Boolean
+        SaveRecord = True
         Try
             ' File.Copy is called without overwrite, so an existing target file makes this fail
-            ' and sets LastErr. SaveReccord copies whatever EndReccord last wrote to the temporary
+            ' and sets LastErr. SaveRecord copies whatever EndRecord last wrote to the temporary
             ' file.
             IO.File.Copy(TempRecordFileName, FileName)
         Catch ex As Exception
             LastErr = ex.Message
-            SaveReccord = False
-            Return SaveReccord
+            SaveRecord = False
+            Return SaveRecord
         End Try
     End Function
 #End Region
@@ -790,7 +790,7 @@ Public Class ClsAPIAudio3
     ''' </summary>
     Public Sub RecReplay_InitPlay()
 
-        ' Replay reads the temporary file that EndReccord saved, so EndReccord must run first for
+        ' Replay reads the temporary file that EndRecord saved, so EndRecord must run first for
         ' the newest recording to be heard.
         If InitPlay(TempRecordFileName, RecordPlayAlias) = True Then
             RecordPlay_State = StateType.Open
@@ -1131,7 +1131,7 @@ Public Class ClsAPIAudio3
             TempRecordFileName = TempFileName
         Catch ex As Exception
             ' If the temporary file cannot be made, the name falls back to temp.wav in the program
-            ' folder without creating it. EndReccord then makes a fresh temporary file when this
+            ' folder without creating it. EndRecord then makes a fresh temporary file when this
             ' one does not exist.
             TempRecordFileName = Application.StartupPath & "\temp.wav"
         End Try
