@@ -50,22 +50,22 @@ Public Class ClsMp3Player
 
         Dim Re As Integer
         Dim S As String
-        Dim Tag As String
+        Dim Command As String
 
-        Tag = "open " & GetMp3Path() & " Alias " & GenPlayerAlias()
+        Command = "open " & GetMp3Path() & " Alias " & GenPlayerAlias()
         S = ""
 
 
-        Re = mciSendString(Tag, S, 0, 0)      'to open the file one
+        Re = mciSendString(Command, S, 0, 0)      'to open the file one
 
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0) 'to stop the file one
+            mciSendString(Command, S, 0, 0) 'to stop the file one
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0) 'close the file one
+            mciSendString(Command, S, 0, 0) 'close the file one
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
@@ -73,19 +73,19 @@ Public Class ClsMp3Player
             Return R_Error
         End If
 
-        Tag = "play " & GenPlayerAlias() & " notify"
+        Command = "play " & GenPlayerAlias() & " notify"
         S = ""
-        Re = mciSendString(Tag, S, 0, _msgform.Handle)
+        Re = mciSendString(Command, S, 0, _msgform.Handle)
 
 
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
@@ -102,19 +102,19 @@ Public Class ClsMp3Player
 
         Dim Re As Integer
         Dim S As String
-        Dim Tag As String
+        Dim Command As String
 
-        Tag = "stop " & GenPlayerAlias()
+        Command = "stop " & GenPlayerAlias()
         S = ""
-        Re = mciSendString(Tag, S, 0, 0)
+        Re = mciSendString(Command, S, 0, 0)
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
@@ -122,19 +122,19 @@ Public Class ClsMp3Player
             Return R_Error
         End If
 
-        Tag = "close " & GenPlayerAlias()
+        Command = "close " & GenPlayerAlias()
         S = ""
-        Re = mciSendString(Tag, S, 0, 0)  'to close one
+        Re = mciSendString(Command, S, 0, 0)  'to close one
 
 
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
@@ -156,20 +156,20 @@ Public Class ClsMp3Player
 
         Dim Re As Integer
         Dim S As String
-        Dim Tag As String
+        Dim Command As String
 
-        Tag = "pause " & GenPlayerAlias()
+        Command = "pause " & GenPlayerAlias()
         S = ""
-        Re = mciSendString(Tag, S, 0, 0) 'to Pause one
+        Re = mciSendString(Command, S, 0, 0) 'to Pause one
 
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
@@ -185,20 +185,20 @@ Public Class ClsMp3Player
 
         Dim Re As Integer
         Dim S As String
-        Dim Tag As String
+        Dim Command As String
 
-        Tag = "resume " & GenPlayerAlias()
+        Command = "resume " & GenPlayerAlias()
         S = ""
-        Re = mciSendString(Tag, S, 0, 0) 'to resume from suspend play
+        Re = mciSendString(Command, S, 0, 0) 'to resume from suspend play
 
         If Re <> 0 Then
-            Tag = "stop " & GenPlayerAlias()
+            Command = "stop " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
-            Tag = "close " & GenPlayerAlias()
+            Command = "close " & GenPlayerAlias()
             S = ""
-            mciSendString(Tag, S, 0, 0)
+            mciSendString(Command, S, 0, 0)
 
             Dim w As String = Space(65536)
             mciGetErrorString(Re, w, 65536)
