@@ -13,7 +13,7 @@ Public Class dueeTTS
     Const ERROR_UNKNOWN As String = "{""rst"":""ERROR_UNKNOWN""}"
     Const ERROR_INVALIDPARAMS As String = "{""rst"":""ERROR_INVALIDPARAMS""}"
     Const ERROR_DEPRECATED As String = "{""rst"":""ERROR_DEPRECATED""}"
-    Const ERROR_BUZY As String = "{""rst"":""ERROR_BUZY""}"
+    Const ERROR_BUSY As String = "{""rst"":""ERROR_BUZY""}"
 
     ''' <summary>
     ''' When isAuido is True, info is the saved file path; otherwise it is one of the error strings.
@@ -35,7 +35,7 @@ Public Class dueeTTS
 
         Public isFirstRequestTokenError As Boolean
         Public isFirstUserTokenError As Boolean
-        Public isFirstBuzyError As Boolean
+        Public isFirstBusyError As Boolean
         Public timeLock As ManualResetEvent
         Public timeOutms As Integer
         Public _wc As WebClient
@@ -98,7 +98,7 @@ Public Class dueeTTS
         requestStc._recognKey = recognKey
         requestStc.isFirstRequestTokenError = True
         requestStc.isFirstUserTokenError = True
-        requestStc.isFirstBuzyError = True
+        requestStc.isFirstBusyError = True
         requestStc._wc = Nothing
         requestStc.timeOutms = timeoutms
 
@@ -164,9 +164,9 @@ Public Class dueeTTS
                     Case ERROR_DEPRECATED
                         MsgBox("Please update to the latest version", MsgBoxStyle.OkOnly, "DallaRix")
                     ' Retried once; a second busy reply goes to the callback as ERROR_UNKNOWN.
-                    Case ERROR_BUZY
-                        If (requestStc.isFirstBuzyError) Then
-                            requestStc.isFirstBuzyError = False
+                    Case ERROR_BUSY
+                        If (requestStc.isFirstBusyError) Then
+                            requestStc.isFirstBusyError = False
                             startRequest(requestStc)
                         Else
                             requestStc._cb.Invoke(False, ERROR_UNKNOWN)
