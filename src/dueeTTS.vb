@@ -16,9 +16,9 @@ Public Class dueeTTS
     Const ERROR_BUSY As String = "{""rst"":""ERROR_BUZY""}"
 
     ''' <summary>
-    ''' When isAuido is True, info is the saved file path; otherwise it is one of the error strings.
+    ''' When isAudio is True, info is the saved file path; otherwise it is one of the error strings.
     ''' </summary>
-    Public Delegate Sub getAudioCallback(ByVal isAuido As Boolean, ByVal info As String)
+    Public Delegate Sub getAudioCallback(ByVal isAudio As Boolean, ByVal info As String)
 
     ''' <summary>
     ''' Carries a request's inputs and retry flags. Being a Structure, it is passed as a boxed copy,
