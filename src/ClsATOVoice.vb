@@ -203,7 +203,7 @@ Public Class ClsATOVoice
             RaiseEvent NeedPrepare(strmd5)
         End If
     End Sub
-    Private Sub getAudioCallback(ByVal isAuido As Boolean, ByVal info As String)
+    Private Sub getAudioCallback(ByVal isAudio As Boolean, ByVal info As String)
         ' Results that arrive after the user ends reading are dropped without touching any state.
         If bIsManMadeEnd = True Then
             Exit Sub
@@ -212,7 +212,7 @@ Public Class ClsATOVoice
         isdown = False
 
 
-        If isAuido = False Then
+        If isAudio = False Then
             ' Errors are matched by their exact JSON text. Any other failure text is ignored.
             ' NeedLogin and NetErr do not raise VoiceEnded.
             Select Case info
