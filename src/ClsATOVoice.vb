@@ -134,7 +134,7 @@ Public Class ClsATOVoice
     ''' Sentences are cached under audiotemp as the MD5 of sentence, reader and speed, so changing
     ''' any one of the three gives a new file name.
     ''' </summary>
-    Public Sub Speakstring(ByVal firstsen As String, ByVal sencondsen As String, Optional ByVal readerID As Integer = 0, Optional ByVal speed As Integer = 0)
+    Public Sub Speakstring(ByVal firstsen As String, ByVal secondsen As String, Optional ByVal readerID As Integer = 0, Optional ByVal speed As Integer = 0)
 
         Dim strmd5 As String
         If Directory.Exists(g_MyDocument & "\audiotemp") = False Then
@@ -152,7 +152,7 @@ Public Class ClsATOVoice
             isAfinish = True
             isBfinish = False
             firstflag = False
-            If Trim(sencondsen) = "" Then
+            If Trim(secondsen) = "" Then
                 Exit Sub
             End If
             ' Only one download runs at a time. If a fetch is still pending, the next sentence is
@@ -160,12 +160,12 @@ Public Class ClsATOVoice
             If isdown = True Then
                 Exit Sub
             End If
-            strmd5 = getstrMD5(sencondsen, readerID, speed)
+            strmd5 = getstrMD5(secondsen, readerID, speed)
             onlinevoicemp3 = g_MyDocument & "\audiotemp\" & strmd5 & ".mp3"
             isdown = True
             ' Prefetches the next sentence while the current one plays. Its callback only records
             ' the file, because firstflag and empty are both false here.
-            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(sencondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
+            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(secondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
         Else
             ' A download is still pending, so neither sentence is finished yet.
             If isdown = True Then
@@ -179,17 +179,17 @@ Public Class ClsATOVoice
                     dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(firstsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
                 End If
             End If
-            If Trim(sencondsen) = "" Then
+            If Trim(secondsen) = "" Then
                 ' No second sentence: getAudioCallback fetches nothing after the first.
                 globalstring = ""
                 Exit Sub
             Else
                 ' Kept so getAudioCallback can request the second sentence once the first has
                 ' arrived.
-                globalstring = replaceuro(Trim(sencondsen))
+                globalstring = replaceuro(Trim(secondsen))
                 globalreader = readerID
                 globalspeed = speed
-                globalstring3 = getstrMD5(sencondsen, readerID, speed)
+                globalstring3 = getstrMD5(secondsen, readerID, speed)
                 globalstring2 = g_MyDocument & "\audiotemp\" & globalstring3 & ".mp3"
                 ' Tells getAudioCallback to play whatever arrives next and then fetch the stored
                 ' sentence.
