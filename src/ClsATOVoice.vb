@@ -29,16 +29,16 @@ Public Class ClsATOVoice
     ' 声音开始播放
     Public Event VoiceStarted(ByVal vid As String)
 
-    Public Event VoiceResumeed(ByVal vid As String)
+    Public Event VoiceResumed(ByVal vid As String)
 
-    Public Event VoicePauseed(ByVal vid As String)
+    Public Event VoicePaused(ByVal vid As String)
 
     ' ttspi将对缓冲区进行朗读，一般会有多句，
     ' 当某句正在朗读的时候，将会发出VoiceHighlight事件。
     Public Event VoiceHighlight(ByVal vid As String)
 
     ' 声音设置发生变化
-    Public Event VoiceChangeed(ByVal vid As String)
+    Public Event VoiceChanged(ByVal vid As String)
 
     ' 发音点
     Public Event VoiceViseMe(ByVal vid As String)
@@ -311,7 +311,7 @@ Public Class ClsATOVoice
             webvoicesp.Mp3Pause()
         End If
 
-        RaiseEvent VoicePauseed(vid)
+        RaiseEvent VoicePaused(vid)
 
         Return vid
     End Function
@@ -325,7 +325,7 @@ Public Class ClsATOVoice
             webvoicesp.Mp3Resume()
         End If
 
-        RaiseEvent VoiceResumeed(vid)
+        RaiseEvent VoiceResumed(vid)
 
         Return vid
     End Function
