@@ -13,12 +13,12 @@ Imports DrareZo.Functions
 Public Class ClsATOVoice
 
 #Region "方法和事件"
-    Private globalstring As String
+    Private nextsentence As String
     Private globalreader As Integer
     Private globalspeed As Integer
     Private globalstring1 As String
-    Private globalstring2 As String
-    Private globalstring3 As String
+    Private nextsentencemp3 As String
+    Private nextsentencemd5 As String
     Public firstflag As Boolean = False
     Private dueeTTSdownload As dueeTTS.getAudioRequestStc
     Private empty As Boolean = False
@@ -181,16 +181,16 @@ Public Class ClsATOVoice
             End If
             If Trim(secondsen) = "" Then
                 ' No second sentence: getAudioCallback fetches nothing after the first.
-                globalstring = ""
+                nextsentence = ""
                 Exit Sub
             Else
                 ' Kept so getAudioCallback can request the second sentence once the first has
                 ' arrived.
-                globalstring = replaceuro(Trim(secondsen))
+                nextsentence = replaceuro(Trim(secondsen))
                 globalreader = readerID
                 globalspeed = speed
-                globalstring3 = getstrMD5(secondsen, readerID, speed)
-                globalstring2 = g_MyDocument & "\audiotemp\" & globalstring3 & ".mp3"
+                nextsentencemd5 = getstrMD5(secondsen, readerID, speed)
+                nextsentencemp3 = g_MyDocument & "\audiotemp\" & nextsentencemd5 & ".mp3"
                 ' Tells getAudioCallback to play whatever arrives next and then fetch the stored
                 ' sentence.
                 If firstflag = False Then
@@ -251,8 +251,8 @@ Public Class ClsATOVoice
             isdown = True
             VoicePlay(info)
             firstflag = False
-            If globalstring <> "" Then
-                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+            If nextsentence <> "" Then
+                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(nextsentence), globalreader, globalspeed, nextsentencemp3, g_requesttoken, g_EMcode, 30000)
             Else
                 isdown = False
             End If
@@ -261,7 +261,7 @@ Public Class ClsATOVoice
                 VoicePlay(info)
                 empty = False
                 isdown = True
-                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(nextsentence), globalreader, globalspeed, nextsentencemp3, g_requesttoken, g_EMcode, 30000)
             End If
         End If
 
