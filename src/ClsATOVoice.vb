@@ -58,7 +58,7 @@ Public Class ClsATOVoice
     Public Event NeedLogin()
 
     Private webvoicesp As ClsMp3Player
-    Private vacb As ClsMp3Player.DG_D_OnEnd = New ClsMp3Player.DG_D_OnEnd(AddressOf Me.webvoicesp_Audio_OnPlayCompleted)
+    Private webvoiceendcallback As ClsMp3Player.DG_D_OnEnd = New ClsMp3Player.DG_D_OnEnd(AddressOf Me.webvoicesp_Audio_OnPlayCompleted)
 
 
     Private looplock_VoiceReady As Boolean
@@ -281,7 +281,7 @@ Public Class ClsATOVoice
         End If
         webvoicesp = Nothing
         GC.Collect()
-        webvoicesp = New ClsMp3Player(vid, vacb)
+        webvoicesp = New ClsMp3Player(vid, webvoiceendcallback)
 
         ' Set before Mp3Play. Only webvoicesp_Audio_OnPlayCompleted or VoiceStop clear it again.
         webvoice_playing = True
