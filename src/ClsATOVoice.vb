@@ -338,16 +338,16 @@ Public Class ClsATOVoice
     Public Function replaceuro(ByVal txt As String) As String
         On Error Resume Next
 
-        Dim lang As String = txt
-        lang = Replace(lang, "‘", "'")
-        lang = Replace(lang, "’", "'")
-        lang = Replace(lang, "—", "-")
+        Dim result As String = txt
+        result = Replace(result, "‘", "'")
+        result = Replace(result, "’", "'")
+        result = Replace(result, "—", "-")
 
         Dim b() As Byte
-        b = Encoding.ASCII.GetBytes(lang.ToCharArray())
-        lang = Encoding.ASCII.GetString(b)
-        lang = HttpUtility.UrlEncode(lang)
-        Return lang
+        b = Encoding.ASCII.GetBytes(result.ToCharArray())
+        result = Encoding.ASCII.GetString(b)
+        result = HttpUtility.UrlEncode(result)
+        Return result
 
     End Function
 
