@@ -890,8 +890,7 @@ Public Class ClsAPIAudio3
         ' a start, pause or resume is the real device mode queried.
         If RecordPlay_State = StateType.Open Or RecordPlay_State = StateType.Close Then Return RecordPlay_State
 
-        Dim state As String = GetState(RecordPlayAlias)
-        Select Case state
+        Select Case GetState(RecordPlayAlias)
             Case "stopped" : Return StateType.Stopped
             Case "playing" : Return StateType.Playing
             Case "Paused" : Return StateType.Paused
@@ -997,8 +996,7 @@ Public Class ClsAPIAudio3
     Public Function Audio_GetState() As StateType
         If AudioPlay_State = StateType.Open Or AudioPlay_State = StateType.Close Then Return AudioPlay_State
 
-        Dim state As String = GetState(AudioPlayAlias)
-        Select Case state
+        Select Case GetState(AudioPlayAlias)
             Case "stopped" : Return StateType.Stopped
             Case "playing" : Return StateType.Playing
             Case "Paused" : Return StateType.Paused
@@ -1104,8 +1102,7 @@ Public Class ClsAPIAudio3
     Public Function BgAudio_GetState() As StateType
         If BgAudioPlay_State = StateType.Open Or BgAudioPlay_State = StateType.Close Then Return BgAudioPlay_State
 
-        Dim state As String = GetState(BgAudioPlayAlias)
-        Select Case state
+        Select Case GetState(BgAudioPlayAlias)
             Case "stopped" : Return StateType.Stopped
             Case "playing" : Return StateType.Playing
             Case "Paused" : Return StateType.Paused
