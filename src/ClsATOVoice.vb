@@ -13,12 +13,12 @@ Imports DrareZo.Functions
 Public Class ClsATOVoice
 
 #Region "方法和事件"
-    Private globalstring As String
+    Private nextsentence As String
     Private globalreader As Integer
     Private globalspeed As Integer
     Private globalstring1 As String
-    Private globalstring2 As String
-    Private globalstring3 As String
+    Private nextsentencemp3 As String
+    Private nextsentencemd5 As String
     Public firstflag As Boolean = False
     Private dueeTTSdownload As dueeTTS.getAudioRequestStc
     Private empty As Boolean = False
@@ -29,16 +29,16 @@ Public Class ClsATOVoice
     ' 声音开始播放
     Public Event VoiceStarted(ByVal vid As String)
 
-    Public Event VoiceResumeed(ByVal vid As String)
+    Public Event VoiceResumed(ByVal vid As String)
 
-    Public Event VoicePauseed(ByVal vid As String)
+    Public Event VoicePaused(ByVal vid As String)
 
     ' ttspi将对缓冲区进行朗读，一般会有多句，
     ' 当某句正在朗读的时候，将会发出VoiceHighlight事件。
     Public Event VoiceHighlight(ByVal vid As String)
 
     ' 声音设置发生变化
-    Public Event VoiceChangeed(ByVal vid As String)
+    Public Event VoiceChanged(ByVal vid As String)
 
     ' 发音点
     Public Event VoiceViseMe(ByVal vid As String)
@@ -58,7 +58,7 @@ Public Class ClsATOVoice
     Public Event NeedLogin()
 
     Private webvoicesp As ClsMp3Player
-    Private vacb As ClsMp3Player.DG_D_OnEnd = New ClsMp3Player.DG_D_OnEnd(AddressOf Me.webvoicesp_Audio_OnPlayCompleted)
+    Private webvoiceendcallback As ClsMp3Player.DG_D_OnEnd = New ClsMp3Player.DG_D_OnEnd(AddressOf Me.webvoicesp_Audio_OnPlayCompleted)
 
 
     Private looplock_VoiceReady As Boolean
@@ -134,7 +134,7 @@ Public Class ClsATOVoice
     ''' Sentences are cached under audiotemp as the MD5 of sentence, reader and speed, so changing
     ''' any one of the three gives a new file name.
     ''' </summary>
-    Public Sub Speakstring(ByVal firstsen As String, ByVal sencondsen As String, Optional ByVal readerID As Integer = 0, Optional ByVal speed As Integer = 0)
+    Public Sub Speakstring(ByVal firstsen As String, ByVal secondsen As String, Optional ByVal readerID As Integer = 0, Optional ByVal speed As Integer = 0)
 
         Dim strmd5 As String
         If Directory.Exists(g_MyDocument & "\audiotemp") = False Then
@@ -152,7 +152,7 @@ Public Class ClsATOVoice
             isAfinish = True
             isBfinish = False
             firstflag = False
-            If Trim(sencondsen) = "" Then
+            If Trim(secondsen) = "" Then
                 Exit Sub
             End If
             ' Only one download runs at a time. If a fetch is still pending, the next sentence is
@@ -160,12 +160,12 @@ Public Class ClsATOVoice
             If isdown = True Then
                 Exit Sub
             End If
-            strmd5 = getstrMD5(sencondsen, readerID, speed)
+            strmd5 = getstrMD5(secondsen, readerID, speed)
             onlinevoicemp3 = g_MyDocument & "\audiotemp\" & strmd5 & ".mp3"
             isdown = True
             ' Prefetches the next sentence while the current one plays. Its callback only records
             ' the file, because firstflag and empty are both false here.
-            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(sencondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
+            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(secondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
         Else
             ' A download is still pending, so neither sentence is finished yet.
             If isdown = True Then
@@ -179,18 +179,18 @@ Public Class ClsATOVoice
                     dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(firstsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
                 End If
             End If
-            If Trim(sencondsen) = "" Then
+            If Trim(secondsen) = "" Then
                 ' No second sentence: getAudioCallback fetches nothing after the first.
-                globalstring = ""
+                nextsentence = ""
                 Exit Sub
             Else
                 ' Kept so getAudioCallback can request the second sentence once the first has
                 ' arrived.
-                globalstring = replaceuro(Trim(sencondsen))
+                nextsentence = replaceuro(Trim(secondsen))
                 globalreader = readerID
                 globalspeed = speed
-                globalstring3 = getstrMD5(sencondsen, readerID, speed)
-                globalstring2 = g_MyDocument & "\audiotemp\" & globalstring3 & ".mp3"
+                nextsentencemd5 = getstrMD5(secondsen, readerID, speed)
+                nextsentencemp3 = g_MyDocument & "\audiotemp\" & nextsentencemd5 & ".mp3"
                 ' Tells getAudioCallback to play whatever arrives next and then fetch the stored
                 ' sentence.
                 If firstflag = False Then
@@ -203,7 +203,7 @@ Public Class ClsATOVoice
             RaiseEvent NeedPrepare(strmd5)
         End If
     End Sub
-    Private Sub getAudioCallback(ByVal isAuido As Boolean, ByVal info As String)
+    Private Sub getAudioCallback(ByVal isAudio As Boolean, ByVal info As String)
         ' Results that arrive after the user ends reading are dropped without touching any state.
         If bIsManMadeEnd = True Then
             Exit Sub
@@ -212,7 +212,7 @@ Public Class ClsATOVoice
         isdown = False
 
 
-        If isAuido = False Then
+        If isAudio = False Then
             ' Errors are matched by their exact JSON text. Any other failure text is ignored.
             ' NeedLogin and NetErr do not raise VoiceEnded.
             Select Case info
@@ -251,8 +251,8 @@ Public Class ClsATOVoice
             isdown = True
             VoicePlay(info)
             firstflag = False
-            If globalstring <> "" Then
-                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+            If nextsentence <> "" Then
+                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(nextsentence), globalreader, globalspeed, nextsentencemp3, g_requesttoken, g_EMcode, 30000)
             Else
                 isdown = False
             End If
@@ -261,7 +261,7 @@ Public Class ClsATOVoice
                 VoicePlay(info)
                 empty = False
                 isdown = True
-                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(globalstring), globalreader, globalspeed, globalstring2, g_requesttoken, g_EMcode, 30000)
+                dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, Trim(nextsentence), globalreader, globalspeed, nextsentencemp3, g_requesttoken, g_EMcode, 30000)
             End If
         End If
 
@@ -281,7 +281,7 @@ Public Class ClsATOVoice
         End If
         webvoicesp = Nothing
         GC.Collect()
-        webvoicesp = New ClsMp3Player(vid, vacb)
+        webvoicesp = New ClsMp3Player(vid, webvoiceendcallback)
 
         ' Set before Mp3Play. Only webvoicesp_Audio_OnPlayCompleted or VoiceStop clear it again.
         webvoice_playing = True
@@ -311,7 +311,7 @@ Public Class ClsATOVoice
             webvoicesp.Mp3Pause()
         End If
 
-        RaiseEvent VoicePauseed(vid)
+        RaiseEvent VoicePaused(vid)
 
         Return vid
     End Function
@@ -325,7 +325,7 @@ Public Class ClsATOVoice
             webvoicesp.Mp3Resume()
         End If
 
-        RaiseEvent VoiceResumeed(vid)
+        RaiseEvent VoiceResumed(vid)
 
         Return vid
     End Function
@@ -338,16 +338,16 @@ Public Class ClsATOVoice
     Public Function replaceuro(ByVal txt As String) As String
         On Error Resume Next
 
-        Dim lang As String = txt
-        lang = Replace(lang, "‘", "'")
-        lang = Replace(lang, "’", "'")
-        lang = Replace(lang, "—", "-")
+        Dim result As String = txt
+        result = Replace(result, "‘", "'")
+        result = Replace(result, "’", "'")
+        result = Replace(result, "—", "-")
 
         Dim b() As Byte
-        b = Encoding.ASCII.GetBytes(lang.ToCharArray())
-        lang = Encoding.ASCII.GetString(b)
-        lang = HttpUtility.UrlEncode(lang)
-        Return lang
+        b = Encoding.ASCII.GetBytes(result.ToCharArray())
+        result = Encoding.ASCII.GetString(b)
+        result = HttpUtility.UrlEncode(result)
+        Return result
 
     End Function
 
