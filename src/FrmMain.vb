@@ -122,13 +122,13 @@ Partial Public Class FrmMain
             Case ResizeDirection.Bottom
                 flag = HTBOTTOM
             Case ResizeDirection.BottomLeft
-                flag = 16
+                flag = HTBOTTOMLEFT
         End Select
         ' A direction with no case leaves flag at -1, and nothing is sent.
         If flag <> -1 Then
             ' Capture held by the pressed control is released before the message is sent.
             ReleaseCapture()
-            SendMessage(Me.Handle, &HA1, flag, 0)
+            SendMessage(Me.Handle, WM_NCLBUTTONDOWN, flag, 0)
         End If
     End Sub
 
