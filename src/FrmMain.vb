@@ -96,7 +96,7 @@ Partial Public Class FrmMain
         ContextMenuStrip4.Show(Panel33, 0, Panel33.Height)
     End Sub
 
-    Private Sub Panel30_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
+    Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
         ' The corner grip resizes only in the normal window state, checked both through
         ' WindowState and bIsMax.
         If (e.Button = System.Windows.Forms.MouseButtons.Left) And WindowState <> FormWindowState.Maximized And Not bIsMax Then
@@ -136,7 +136,7 @@ Partial Public Class FrmMain
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub Panel29_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
+    Private Sub PictureBox1_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseMove
         Me.Cursor = Cursors.SizeNWSE
     End Sub
 
