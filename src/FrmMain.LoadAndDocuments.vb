@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         ' the UI thread. With this check off, such access raises no InvalidOperationException.
         Control.CheckForIllegalCrossThreadCalls = False
         ' The current class value is ORed with the new bit, so bits already set stay set.
-        SetClassLong(Me.Handle, -26, GetClassLong(Me.Handle, -26) Or &H20000)
+        SetClassLong(Me.Handle, GCL_STYLE, GetClassLong(Me.Handle, GCL_STYLE) Or CS_DROPSHADOW)
         isReading = False
         g_bMainFormFlag = True
         bIsManMadeEnd = False
