@@ -179,11 +179,11 @@ Partial Public Class FrmMain
             ' Page 0 is the first page, so Up does nothing there.
             If PageNum > 0 Then
                 PageNum = PageNum - 1
-                Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, HTLEFT, 1)
+                Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
                 ' BasNum is 10 minus the highest index of the first list. VB Split on an empty
                 ' string gives one empty element, so no words gives UBound 0 and BasNum 10, and
                 ' all slots come from g_WordN. Seven words give UBound 6 and BasNum 4.
-                BasNum = HTLEFT - (UBound(Split(Trim(jtestinto), " ")))
+                BasNum = 10 - (UBound(Split(Trim(jtestinto), " ")))
                 ' Fewer than ten words from g_WordNBas means a second list from g_WordN fills the
                 ' rest of the page.
                 If UBound(Split(Trim(jtestinto), " ")) < 9 Then
@@ -212,8 +212,8 @@ Partial Public Class FrmMain
             ' Advances first and steps back below if the new page turns out empty, so PageNum
             ' stays on the last page with words.
             PageNum = PageNum + 1
-            Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, HTLEFT, 1)
-            BasNum = HTLEFT - (UBound(Split(Trim(jtestinto), " ")))
+            Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
+            BasNum = 10 - (UBound(Split(Trim(jtestinto), " ")))
             If UBound(Split(Trim(jtestinto), " ")) < 9 Then
                 ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
             Else
@@ -266,9 +266,9 @@ Partial Public Class FrmMain
 
     Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim hRegion As Integer
-        ' The rounded region is rebuilt at the new size on every resize. HTTOP (12) sets the width
+        ' The rounded region is rebuilt at the new size on every resize. 12 sets the width
         ' and height of the corner ellipse.
-        hRegion = CreateRoundRectRgn(0, 0, Me.Width, Me.Height, HTTOP, HTTOP)
+        hRegion = CreateRoundRectRgn(0, 0, Me.Width, Me.Height, 12, 12)
         ' After SetWindowRgn succeeds the system owns the region handle, so it is not deleted
         ' here.
         SetWindowRgn(Me.Handle, hRegion, True)
