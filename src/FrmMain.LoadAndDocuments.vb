@@ -175,25 +175,25 @@ Partial Public Class FrmMain
 
     Private Sub WordHelpUp()
         Try
-            Dim ja As String
+            Dim strMoreWords As String
             ' Page 0 is the first page, so Up does nothing there.
             If PageNum > 0 Then
                 PageNum = PageNum - 1
-                Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
+                Dim strBasWords As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
                 ' BasNum is 10 minus the highest index of the first list. VB Split on an empty
                 ' string gives one empty element, so no words gives UBound 0 and BasNum 10, and
                 ' all slots come from g_WordN. Seven words give UBound 6 and BasNum 4.
-                BasNum = 10 - (UBound(Split(Trim(jtestinto), " ")))
+                BasNum = 10 - (UBound(Split(Trim(strBasWords), " ")))
                 ' Fewer than ten words from g_WordNBas means a second list from g_WordN fills the
                 ' rest of the page.
-                If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                    ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
+                If UBound(Split(Trim(strBasWords), " ")) < 9 Then
+                    strMoreWords = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
                 Else
-                    ja = ""
+                    strMoreWords = ""
                 End If
 
 
-                Dim Strwh As String = Trim(jtestinto & " " & ja)
+                Dim Strwh As String = Trim(strBasWords & " " & strMoreWords)
                 System.Windows.Forms.Application.DoEvents()
                 If Trim(Strwh) <> "" Then
                     AddTotalList(Strwh)
@@ -208,19 +208,19 @@ Partial Public Class FrmMain
 
     Private Sub WordHelpDown()
         Try
-            Dim ja As String
+            Dim strMoreWords As String
             ' Advances first and steps back below if the new page turns out empty, so PageNum
             ' stays on the last page with words.
             PageNum = PageNum + 1
-            Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
-            BasNum = 10 - (UBound(Split(Trim(jtestinto), " ")))
-            If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
+            Dim strBasWords As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
+            BasNum = 10 - (UBound(Split(Trim(strBasWords), " ")))
+            If UBound(Split(Trim(strBasWords), " ")) < 9 Then
+                strMoreWords = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
             Else
-                ja = ""
+                strMoreWords = ""
             End If
 
-            Dim Strwh As String = Trim(jtestinto & " " & ja)
+            Dim Strwh As String = Trim(strBasWords & " " & strMoreWords)
             System.Windows.Forms.Application.DoEvents()
             If Trim(Strwh) <> "" Then
                 AddTotalList(Strwh)
