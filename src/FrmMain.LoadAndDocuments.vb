@@ -539,13 +539,13 @@ Partial Public Class FrmMain
         If g_bSpellLetter = True Then
             letter.Checked = True
         End If
-        Dim word2 = CType(ContextMenuStrip6.Items.Item(1), ToolStripMenuItem)
+        Dim word = CType(ContextMenuStrip6.Items.Item(1), ToolStripMenuItem)
         If g_bSpellWord = True Then
-            word2.Checked = True
+            word.Checked = True
         End If
-        Dim word3 = CType(ContextMenuStrip6.Items.Item(2), ToolStripMenuItem)
+        Dim sentence = CType(ContextMenuStrip6.Items.Item(2), ToolStripMenuItem)
         If g_bSpellSen = True Then
-            word3.Checked = True
+            sentence.Checked = True
         End If
     End Sub
 
