@@ -250,10 +250,10 @@ Partial Public Class FrmMain
 
 
             If bIsTextChanged Then
-                Dim m_Result As Integer
-                m_Result = MsgBox("Do you need save the file?", MsgBoxStyle.YesNoCancel, "DallaRix")
+                Dim nResult As Integer
+                nResult = MsgBox("Do you need save the file?", MsgBoxStyle.YesNoCancel, "DallaRix")
 
-                Select Case m_Result
+                Select Case nResult
                     Case MsgBoxResult.Yes
                         Try
                             Dim str As String = LCase(Path.GetExtension(m_Currentfile))
