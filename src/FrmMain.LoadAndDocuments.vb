@@ -14,7 +14,7 @@ Partial Public Class FrmMain
         ' the UI thread. With this check off, such access raises no InvalidOperationException.
         Control.CheckForIllegalCrossThreadCalls = False
         ' The current class value is ORed with the new bit, so bits already set stay set.
-        SetClassLong(Me.Handle, -26, GetClassLong(Me.Handle, -26) Or &H20000)
+        SetClassLong(Me.Handle, GCL_STYLE, GetClassLong(Me.Handle, GCL_STYLE) Or CS_DROPSHADOW)
         isReading = False
         g_bMainFormFlag = True
         bIsManMadeEnd = False
@@ -175,25 +175,25 @@ Partial Public Class FrmMain
 
     Private Sub WordHelpUp()
         Try
-            Dim ja As String
+            Dim strMoreWords As String
             ' Page 0 is the first page, so Up does nothing there.
             If PageNum > 0 Then
                 PageNum = PageNum - 1
-                Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, HTLEFT, 1)
+                Dim strBasWords As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
                 ' BasNum is 10 minus the highest index of the first list. VB Split on an empty
                 ' string gives one empty element, so no words gives UBound 0 and BasNum 10, and
                 ' all slots come from g_WordN. Seven words give UBound 6 and BasNum 4.
-                BasNum = HTLEFT - (UBound(Split(Trim(jtestinto), " ")))
+                BasNum = 10 - (UBound(Split(Trim(strBasWords), " ")))
                 ' Fewer than ten words from g_WordNBas means a second list from g_WordN fills the
                 ' rest of the page.
-                If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                    ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
+                If UBound(Split(Trim(strBasWords), " ")) < 9 Then
+                    strMoreWords = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, (PageNum * 10) - BasNum, BasNum, 2)
                 Else
-                    ja = ""
+                    strMoreWords = ""
                 End If
 
 
-                Dim Strwh As String = Trim(jtestinto & " " & ja)
+                Dim Strwh As String = Trim(strBasWords & " " & strMoreWords)
                 System.Windows.Forms.Application.DoEvents()
                 If Trim(Strwh) <> "" Then
                     AddTotalList(Strwh)
@@ -208,19 +208,19 @@ Partial Public Class FrmMain
 
     Private Sub WordHelpDown()
         Try
-            Dim ja As String
+            Dim strMoreWords As String
             ' Advances first and steps back below if the new page turns out empty, so PageNum
             ' stays on the last page with words.
             PageNum = PageNum + 1
-            Dim jtestinto As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, HTLEFT, 1)
-            BasNum = HTLEFT - (UBound(Split(Trim(jtestinto), " ")))
-            If UBound(Split(Trim(jtestinto), " ")) < 9 Then
-                ja = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
+            Dim strBasWords As String = spellword.GetSpellWordHelper(spellword.WordTotalAdBs, spellword.g_WordNBas, FString, PageNum * 10, 10, 1)
+            BasNum = 10 - (UBound(Split(Trim(strBasWords), " ")))
+            If UBound(Split(Trim(strBasWords), " ")) < 9 Then
+                strMoreWords = spellword.GetSpellWordHelper(spellword.WordTotalAd, spellword.g_WordN, FString, BasNum + (PageNum * 10), BasNum, 2)
             Else
-                ja = ""
+                strMoreWords = ""
             End If
 
-            Dim Strwh As String = Trim(jtestinto & " " & ja)
+            Dim Strwh As String = Trim(strBasWords & " " & strMoreWords)
             System.Windows.Forms.Application.DoEvents()
             If Trim(Strwh) <> "" Then
                 AddTotalList(Strwh)
@@ -266,9 +266,9 @@ Partial Public Class FrmMain
 
     Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Dim hRegion As Integer
-        ' The rounded region is rebuilt at the new size on every resize. HTTOP (12) sets the width
+        ' The rounded region is rebuilt at the new size on every resize. 12 sets the width
         ' and height of the corner ellipse.
-        hRegion = CreateRoundRectRgn(0, 0, Me.Width, Me.Height, HTTOP, HTTOP)
+        hRegion = CreateRoundRectRgn(0, 0, Me.Width, Me.Height, 12, 12)
         ' After SetWindowRgn succeeds the system owns the region handle, so it is not deleted
         ' here.
         SetWindowRgn(Me.Handle, hRegion, True)
@@ -539,13 +539,13 @@ Partial Public Class FrmMain
         If g_bSpellLetter = True Then
             letter.Checked = True
         End If
-        Dim word2 = CType(ContextMenuStrip6.Items.Item(1), ToolStripMenuItem)
+        Dim word = CType(ContextMenuStrip6.Items.Item(1), ToolStripMenuItem)
         If g_bSpellWord = True Then
-            word2.Checked = True
+            word.Checked = True
         End If
-        Dim word3 = CType(ContextMenuStrip6.Items.Item(2), ToolStripMenuItem)
+        Dim sentence = CType(ContextMenuStrip6.Items.Item(2), ToolStripMenuItem)
         If g_bSpellSen = True Then
-            word3.Checked = True
+            sentence.Checked = True
         End If
     End Sub
 
