@@ -34,10 +34,10 @@ Public Class NAREST
 #Region "UTF8编码字符串格式化为HashTable"
     Public Shared Function GetHashTableByRstStr(ByVal SourceString As String) As System.Collections.Hashtable
         Dim re As New System.Collections.Hashtable
-        Dim ltta As String() = SourceString.Split(New Char() {"&"c})
-        For Each item As String In ltta
-            Dim lttb As String() = item.Split(New Char() {"="c})
-            re.Add(NAREST.GetRstDec(lttb(0)), NAREST.GetRstDec(lttb(1)))
+        Dim pairs As String() = SourceString.Split(New Char() {"&"c})
+        For Each item As String In pairs
+            Dim keyValue As String() = item.Split(New Char() {"="c})
+            re.Add(NAREST.GetRstDec(keyValue(0)), NAREST.GetRstDec(keyValue(1)))
         Next
         Return re
     End Function
@@ -176,8 +176,8 @@ Public Class StringUtils
 
     Public Shared Function IsInStrArray(ByVal item As String, ByVal list() As String) As Boolean
         On Error Resume Next
-        For Each two As String In list
-            If item = two Then Return True
+        For Each entry As String In list
+            If item = entry Then Return True
         Next
         Return False
     End Function
@@ -208,10 +208,10 @@ Public Class StringUtils
     Public Shared Function IsStringUnreadable(ByVal str As String) As Boolean
         On Error Resume Next
         If str = "" Then Return True
-        Dim btn() As String = {" ", vbLf, vbCr, vbTab}
+        Dim blanks() As String = {" ", vbLf, vbCr, vbTab}
         For i As Integer = 0 To Len(str) - 1
             If Not StringUtils.IsInStrArray(str.Substring(i, _
-              1), btn) Then Return False
+              1), blanks) Then Return False
         Next
 
         Return True
