@@ -65,7 +65,6 @@ Public Class NAREST
 
         Dim mt As String
         Dim parb As Byte() = Me.GetParEncToBytes(Data)
-        Dim rstb As Byte()
 
         Select Case Method
             Case NAREST.MethodType.HttpPOST
@@ -82,8 +81,7 @@ Public Class NAREST
                 mt = "GET"
         End Select
 
-        rstb = Me.wsc.UploadData(Url, mt, parb)
-        Return Me.GetRstStringDec(rstb)
+        Return Me.GetRstStringDec(Me.wsc.UploadData(Url, mt, parb))
     End Function
 
 #End Region
@@ -266,10 +264,8 @@ Friend Module WsVoiceSrv
             values.Add("recognkey", g_EMcode)
         End If
         values.Add("clientkey", "YOUR_CLIENT_KEY")
-        Dim re As voicelistresult
         Try
-            re = JsonConvert.DeserializeObject(ws.UploadData(wsphpurl + "enumerate", NAREST.GetDataStrByHashTable(values), NAREST.MethodType.HttpPOST), GetType(voicelistresult))
-            Return re
+            Return JsonConvert.DeserializeObject(ws.UploadData(wsphpurl + "enumerate", NAREST.GetDataStrByHashTable(values), NAREST.MethodType.HttpPOST), GetType(voicelistresult))
         Catch ex As Exception
             Functions.WriteLog("WsVoiceSrv", "getvoicelistbyphp", ex.Message)
         End Try
