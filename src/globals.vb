@@ -225,8 +225,8 @@ Module Globals
             For i As Integer = 0 To g_AllReader.Length - 1
                 cmbbox.Items.Add(g_AllReader(i).Name)
             Next
-            If g_xianshiWreader < cmbbox.Items.Count Then
-                cmbbox.SelectedIndex = g_xianshiWreader
+            If g_shownWreader < cmbbox.Items.Count Then
+                cmbbox.SelectedIndex = g_shownWreader
             End If
 
         Catch ex As Exception
@@ -596,7 +596,7 @@ Module Globals
     Public g_nReader As Integer
     Public g_nSpeed As Integer
     Public g_wReader As Integer
-    Public g_xianshiWreader As Integer
+    Public g_shownWreader As Integer
     Public g_Nowcharnum As Integer
 
     Public Structure AReader
