@@ -88,8 +88,7 @@ Module Globals
     End Function
 
     Public Function getbase64(ByVal str As String) As String
-        Dim data() As Byte = System.Text.Encoding.Default.GetBytes(str)
-        Return Convert.ToBase64String(data)
+        Return Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(str))
     End Function
 
     Public Function getusertokenbyfb() As String
@@ -468,12 +467,10 @@ Module Globals
             End If
 
         Next
-        Dim voicelang As String
 
         For i = 0 To new_arrayVoice(0).arrayVoice.Length - 1
             ReDim Preserve g_Reader(i)
-            voicelang = new_arrayVoice(0).languages
-            Select Case voicelang
+            Select Case new_arrayVoice(0).languages
                 Case "en_us"
                     Lang = "US English, "
                 Case "en_uk"
