@@ -582,15 +582,15 @@ Module Modglobal
     ''' <summary>
     ''' Selects the saved reader only when g_nReader is within the item count.
     ''' </summary>
-    Public Sub InitContextMenuReaderAll(ByRef cmbbox As ContextMenuStrip)
+    Public Sub InitContextMenuReaderAll(ByRef contextMenu As ContextMenuStrip)
         On Error Resume Next
         Dim i As Integer
-        cmbbox.Items.Clear()
+        contextMenu.Items.Clear()
         For i = 0 To g_Reader.Length - 1
-            cmbbox.Items.Add(g_Reader(i).ShowName)
+            contextMenu.Items.Add(g_Reader(i).ShowName)
         Next
-        If g_nReader < cmbbox.Items.Count Then
-            cmbbox.Items.Item(g_nReader).Select()
+        If g_nReader < contextMenu.Items.Count Then
+            contextMenu.Items.Item(g_nReader).Select()
         End If
 
     End Sub
