@@ -534,7 +534,7 @@ Module Modglobal
     Public voicelistAry() As VoiceSourceArray
     ''' <summary>
     ''' Groups voices by language code, keeping their original order within each group. The
-    ''' languages in ddlist come first, in ddlist order, and all other groups follow. The name keeps
+    ''' languages in firstLangs come first, in firstLangs order, and all other groups follow. The name keeps
     ''' only the text before the first comma.
     ''' </summary>
     Public Sub GetVoiceSource()
@@ -554,19 +554,19 @@ Module Modglobal
                 voicegroup.Add(tempitem.Lang, templist)
             End If
         Next
-        Dim ddlist() As String = New String() {"en_us", "en_uk", "fr_fr", "de_de", "es_us", "it_it"}
+        Dim firstLangs() As String = New String() {"en_us", "en_uk", "fr_fr", "de_de", "es_us", "it_it"}
         Dim idx As Integer = 0
         ' Sized to the total voice count so every voice gets a slot. A list with 0 voices gives an
         ' empty array.
         ReDim voicelistAry(size - 1)
-        For j As Integer = 0 To (ddlist.Length - 1)
+        For j As Integer = 0 To (firstLangs.Length - 1)
 
-            If voicegroup.ContainsKey(ddlist(j)) Then
-                For Each val As VoiceSourceArray In voicegroup(ddlist(j))
+            If voicegroup.ContainsKey(firstLangs(j)) Then
+                For Each val As VoiceSourceArray In voicegroup(firstLangs(j))
                     voicelistAry(idx) = val
                     idx += 1
                 Next
-                voicegroup.Remove(ddlist(j))
+                voicegroup.Remove(firstLangs(j))
             End If
         Next
 
