@@ -34,10 +34,10 @@ Public Class NAREST
 #Region "UTF8编码字符串格式化为HashTable"
     Public Shared Function GetHashTableByRstStr(ByVal SourceString As String) As System.Collections.Hashtable
         Dim re As New System.Collections.Hashtable
-        Dim ltta As String() = SourceString.Split(New Char() {"&"c})
-        For Each item As String In ltta
-            Dim lttb As String() = item.Split(New Char() {"="c})
-            re.Add(NAREST.GetRstDec(lttb(0)), NAREST.GetRstDec(lttb(1)))
+        Dim pairs As String() = SourceString.Split(New Char() {"&"c})
+        For Each item As String In pairs
+            Dim keyValue As String() = item.Split(New Char() {"="c})
+            re.Add(NAREST.GetRstDec(keyValue(0)), NAREST.GetRstDec(keyValue(1)))
         Next
         Return re
     End Function
@@ -65,7 +65,6 @@ Public Class NAREST
 
         Dim mt As String
         Dim parb As Byte() = Me.GetParEncToBytes(Data)
-        Dim rstb As Byte()
 
         Select Case Method
             Case NAREST.MethodType.HttpPOST
@@ -82,8 +81,7 @@ Public Class NAREST
                 mt = "GET"
         End Select
 
-        rstb = Me.wsc.UploadData(Url, mt, parb)
-        Return Me.GetRstStringDec(rstb)
+        Return Me.GetRstStringDec(Me.wsc.UploadData(Url, mt, parb))
     End Function
 
 #End Region
@@ -176,8 +174,8 @@ Public Class StringUtils
 
     Public Shared Function IsInStrArray(ByVal item As String, ByVal list() As String) As Boolean
         On Error Resume Next
-        For Each two As String In list
-            If item = two Then Return True
+        For Each entry As String In list
+            If item = entry Then Return True
         Next
         Return False
     End Function
@@ -208,10 +206,10 @@ Public Class StringUtils
     Public Shared Function IsStringUnreadable(ByVal str As String) As Boolean
         On Error Resume Next
         If str = "" Then Return True
-        Dim btn() As String = {" ", vbLf, vbCr, vbTab}
+        Dim blanks() As String = {" ", vbLf, vbCr, vbTab}
         For i As Integer = 0 To Len(str) - 1
             If Not StringUtils.IsInStrArray(str.Substring(i, _
-              1), btn) Then Return False
+              1), blanks) Then Return False
         Next
 
         Return True
@@ -266,10 +264,8 @@ Friend Module WsVoiceSrv
             values.Add("recognkey", g_EMcode)
         End If
         values.Add("clientkey", "YOUR_CLIENT_KEY")
-        Dim re As voicelistresult
         Try
-            re = JsonConvert.DeserializeObject(ws.UploadData(wsphpurl + "enumerate", NAREST.GetDataStrByHashTable(values), NAREST.MethodType.HttpPOST), GetType(voicelistresult))
-            Return re
+            Return JsonConvert.DeserializeObject(ws.UploadData(wsphpurl + "enumerate", NAREST.GetDataStrByHashTable(values), NAREST.MethodType.HttpPOST), GetType(voicelistresult))
         Catch ex As Exception
             Functions.WriteLog("WsVoiceSrv", "getvoicelistbyphp", ex.Message)
         End Try

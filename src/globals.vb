@@ -88,8 +88,7 @@ Module Globals
     End Function
 
     Public Function getbase64(ByVal str As String) As String
-        Dim data() As Byte = System.Text.Encoding.Default.GetBytes(str)
-        Return Convert.ToBase64String(data)
+        Return Convert.ToBase64String(System.Text.Encoding.Default.GetBytes(str))
     End Function
 
     Public Function getusertokenbyfb() As String
@@ -225,8 +224,8 @@ Module Globals
             For i As Integer = 0 To g_AllReader.Length - 1
                 cmbbox.Items.Add(g_AllReader(i).Name)
             Next
-            If g_xianshiWreader < cmbbox.Items.Count Then
-                cmbbox.SelectedIndex = g_xianshiWreader
+            If g_shownWreader < cmbbox.Items.Count Then
+                cmbbox.SelectedIndex = g_shownWreader
             End If
 
         Catch ex As Exception
@@ -468,12 +467,10 @@ Module Globals
             End If
 
         Next
-        Dim voicelang As String
 
         For i = 0 To new_arrayVoice(0).arrayVoice.Length - 1
             ReDim Preserve g_Reader(i)
-            voicelang = new_arrayVoice(0).languages
-            Select Case voicelang
+            Select Case new_arrayVoice(0).languages
                 Case "en_us"
                     Lang = "US English, "
                 Case "en_uk"
@@ -596,7 +593,7 @@ Module Globals
     Public g_nReader As Integer
     Public g_nSpeed As Integer
     Public g_wReader As Integer
-    Public g_xianshiWreader As Integer
+    Public g_shownWreader As Integer
     Public g_Nowcharnum As Integer
 
     Public Structure AReader
