@@ -241,7 +241,7 @@ Partial Public Class CLSVoice
     ''' Calling while paused in the middle of speech resumes the current text instead of speaking
     ''' readtext.
     ''' </summary>
-    Sub TTSSpeak(ByVal readtext As String, ByVal m_bPaused As Boolean, ByVal m_bSpeaking As Boolean)
+    Sub TTSSpeak(ByVal readtext As String, ByVal bPaused As Boolean, ByVal bSpeaking As Boolean)
         On Error Resume Next
 
         ' Once the marker is seen, XML mode stays on for later calls until isSpFlagIsXML(False) or
@@ -251,7 +251,7 @@ Partial Public Class CLSVoice
             m_speakFlags = m_speakFlags Or SpeechVoiceSpeakFlags.SVSFIsXML
         End If
 
-        If Not (m_bPaused And m_bSpeaking) Then
+        If Not (bPaused And bSpeaking) Then
 
             Dim de As String
             de = Me.Voice.Voice.GetDescription
@@ -273,7 +273,7 @@ Partial Public Class CLSVoice
             Me.Voice.Speak(readtext, Me.m_speakFlags)
 
         End If
-        If m_bPaused = True Then Me.Voice.Resume()
+        If bPaused = True Then Me.Voice.Resume()
         Me.isSpFlagIsFilename = False
     End Sub
 
