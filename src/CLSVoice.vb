@@ -162,10 +162,10 @@ Partial Public Class CLSVoice
     End Structure
     ''' <summary>
     ''' Groups voices by the first language ID of each voice, in first-seen order. descrs, names and
-    ''' langauges come from separate enumerations of the same list and are indexed together.
+    ''' languages come from separate enumerations of the same list and are indexed together.
     ''' </summary>
     Function GetVoiceList() As VoiceList()
-        Dim descrs(), langauges(), names() As String, VM() As Hashtable = Nothing
+        Dim descrs(), languages(), names() As String, VM() As Hashtable = Nothing
         Dim VL() As VoiceList
         Dim i As Short
         Dim k, q As Integer
@@ -173,28 +173,28 @@ Partial Public Class CLSVoice
         descrs = Split(GetVoiceDescription, ";")
         names = Split(GetVoiceNames, ";")
         'gracefully handles cases when no voice is installed
-        langauges = Split(GetVoicelanguage, "@")
+        languages = Split(GetVoicelanguage, "@")
 
         If descrs(descrs.Length - 1) = "" Then ReDim Preserve descrs(descrs.Length - 2)
         If names(names.Length - 1) = "" Then ReDim Preserve names(names.Length - 2)
-        If langauges(langauges.Length - 1) = "" Then ReDim Preserve langauges(langauges.Length - 2)
+        If languages(languages.Length - 1) = "" Then ReDim Preserve languages(languages.Length - 2)
 
         ' VL starts with one blank slot, and the first new language is written into it because
         ' ReDim Preserve VL(0) keeps the size at one.
         ReDim VL(0)
         k = 0
-        For i = 0 To langauges.Length - 1
+        For i = 0 To languages.Length - 1
             Dim bHas As Boolean = False
 
             For q = 0 To VL.Length - 1
                 ' The whole list is scanned with no early exit, so a language already present is
                 ' never added twice.
-                If VL(q).languagekey = langauges(i).Split(";")(0) Then bHas = True
+                If VL(q).languagekey = languages(i).Split(";")(0) Then bHas = True
             Next
             If bHas = False Then
                 ReDim Preserve VL(k)
-                VL(k).languagekey = langauges(i).Split(";")(0)
-                VL(k).Voicelanguage = getlanguagename(langauges(i))
+                VL(k).languagekey = languages(i).Split(";")(0)
+                VL(k).Voicelanguage = getlanguagename(languages(i))
                 k = k + 1
 
             End If
@@ -206,7 +206,7 @@ Partial Public Class CLSVoice
         k = 0
         For i = 0 To descrs.Length - 1
             For q = 0 To VL.Length - 1
-                If VL(q).languagekey = langauges(i).Split(";")(0) Then
+                If VL(q).languagekey = languages(i).Split(";")(0) Then
                     If VL(q).VoiceMessage Is Nothing Then
                         ReDim VL(q).VoiceMessage(0)
                     Else
@@ -350,12 +350,12 @@ Partial Public Class CLSVoice
         Voice.AudioOutputStream = OutputStream
 
     End Sub
-    Sub SetVolume(ByVal Volum As Integer)
+    Sub SetVolume(ByVal Volume As Integer)
         On Error Resume Next
         ' Clamped to 0..100, e.g. -5 becomes 0.
-        If Volum <= 0 Then Volum = 0
-        If Volum >= 100 Then Volum = 100
-        Me.Voice.Volume = Volum
+        If Volume <= 0 Then Volume = 0
+        If Volume >= 100 Then Volume = 100
+        Me.Voice.Volume = Volume
     End Sub
 
     Sub SetSpeaker(ByVal VoiceID As Integer)
