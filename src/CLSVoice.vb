@@ -253,10 +253,8 @@ Partial Public Class CLSVoice
 
         If Not (bPaused And bSpeaking) Then
 
-            Dim de As String
-            de = Me.Voice.Voice.GetDescription
             ' Voices whose description contains "22k" get 22 kHz output and all others 16 kHz.
-            If de.Contains("22k") Then
+            If Me.Voice.Voice.GetDescription.Contains("22k") Then
                 Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
             Else
                 Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT16kHz16BitMono
@@ -324,8 +322,7 @@ Partial Public Class CLSVoice
     ''' </summary>
     Sub Convert(ByVal filename As String, ByVal readtext As String, Optional ByVal formattype As SpeechAudioFormatType = SpeechAudioFormatType.SAFT22kHz16BitMono)
         On Error Resume Next
-        Dim de As String = Me.Voice.Voice.GetDescription
-        If de.Contains("22k") Then
+        If Me.Voice.Voice.GetDescription.Contains("22k") Then
             Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
         Else
             Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT16kHz16BitMono
