@@ -400,15 +400,15 @@ Public Class CLSSpellAssist
         sText = rchText.Text
         If sStartIdx = 0 Then Exit Function
         Try
-            For wrdcnt As Integer = sStartIdx To 1 Step -1
-                sStr = sText.Substring(wrdcnt - 1, 1)
+            For charIdx As Integer = sStartIdx To 1 Step -1
+                sStr = sText.Substring(charIdx - 1, 1)
 
                 ' A line feed right before the cursor is not a boundary, so the search goes on
                 ' into the previous line.
-                If sStr = vbLf And wrdcnt = sStartIdx Then
+                If sStr = vbLf And charIdx = sStartIdx Then
 
                 ElseIf sStr = vbLf Or ISWordFinish(CChar(sStr)) Then
-                    sEndIdx = wrdcnt
+                    sEndIdx = charIdx
                     Exit For
                 Else
                     sEndIdx = 0
@@ -510,11 +510,11 @@ Public Class CLSSpellAssist
     End Function
 
     ''' <summary>
-    ''' Returns up to WordNum space-separated words from WordT that contain FundStr, after skipping
+    ''' Returns up to WordNum space-separated words from WordT that contain FindStr, after skipping
     ''' lStartIdx of them. A first character outside a to z gives an empty string.
     ''' </summary>
     Public Function GetSpellWordHelper(ByVal WordT() As WordAd, ByVal wordN() As WordNum, _
-                                       ByVal FundStr As String, ByVal lStartIdx As Long, _
+                                       ByVal FindStr As String, ByVal lStartIdx As Long, _
                                        ByVal WordNum As Integer, ByVal Mflag As Integer) As String
         ' Flag  0：get original word；１：get added words
         Dim lpos, lCompare As Long
@@ -526,7 +526,7 @@ Public Class CLSSpellAssist
         On Error Resume Next
 
         spellStr = ""
-        FirstL = Asc(Mid(LCase(FundStr), 1, 1)) - Asc("a")
+        FirstL = Asc(Mid(LCase(FindStr), 1, 1)) - Asc("a")
 
         If FirstL < 0 Or FirstL > 25 Then Return spellStr
         MinNum = wordN(FirstL).wordmin
@@ -538,7 +538,7 @@ Public Class CLSSpellAssist
         Do While (MinNum <> MaxNum)
             lpos = Fix((MinNum + MaxNum) / 2)
 
-            lCompare = StrComp(FundStr, _
+            lCompare = StrComp(FindStr, _
                                WordT(lpos).word.WordString, CompareMethod.Text)
             If lCompare = 0 Then
                 MinNum = lpos
@@ -556,19 +556,19 @@ Public Class CLSSpellAssist
                 MaxNum = lpos
             End If
         Loop
-        ' If the entry where the search ended does not contain FundStr, listing starts one entry
+        ' If the entry where the search ended does not contain FindStr, listing starts one entry
         ' later.
-        If InStr(1, WordT(MinNum).word.WordString, FundStr, CompareMethod.Text) <= 0 Then
+        If InStr(1, WordT(MinNum).word.WordString, FindStr, CompareMethod.Text) <= 0 Then
             MinNum = MinNum + 1
         End If
         Dim i As Long
         i = 0
         ' Skips lStartIdx earlier matches to reach the requested page. Entries with Flag 1 are
-        ' passed over without being counted, and the first entry that does not contain FundStr
+        ' passed over without being counted, and the first entry that does not contain FindStr
         ' stops the skip.
         Do While i < lStartIdx
             If MinNum > UBound(WordT) Then Exit Do
-            If InStr(1, WordT(MinNum).word.WordString, FundStr, CompareMethod.Text) > 0 Then
+            If InStr(1, WordT(MinNum).word.WordString, FindStr, CompareMethod.Text) > 0 Then
 
                 If WordT(MinNum).Flag = 0 Then
                     i = i + 1
@@ -585,7 +585,7 @@ Public Class CLSSpellAssist
         For FoundNum = 0 To WordNum - 1
             If MinNum > UBound(WordT) Then Exit For
 
-            If InStr(1, WordT(MinNum).word.WordString, FundStr, CompareMethod.Text) > 0 Then
+            If InStr(1, WordT(MinNum).word.WordString, FindStr, CompareMethod.Text) > 0 Then
                 If WordT(MinNum).Flag = 0 Then
                     spellStr = spellStr & Trim(WordT(MinNum).word.WordString) & " "
                 Else
