@@ -47,10 +47,10 @@ Public Class CLSTestPrepare
         If text.Substring(pos - 1, 1) = " " Then
             Return False
         End If
-        Dim kStr As String = GetNearestWord(pos, text)
+        Dim nearestWord As String = GetNearestWord(pos, text)
         Dim str As String
         For Each str In New String(7) {"Mr.", "Dr.", "a.m.", "p.m.", "A.M.", "P.M.", "A.D.", "B.C."}
-            If kStr = str Then
+            If nearestWord = str Then
                 Return True
             End If
         Next
