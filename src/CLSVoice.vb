@@ -19,8 +19,8 @@ Partial Public Class CLSVoice
         ' The flags are distinct bits, so adding them is the same as Or-ing them.
         m_speakFlags = SpeechVoiceSpeakFlags.SVSFIsNotXML + SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak + _
                             SpeechVoiceSpeakFlags.SVSFlagsAsync
-        isSpFlagPurgeBeforeSpeak(True)
-        isSVSFlagsAsync(True)
+        SetSpFlagPurgeBeforeSpeak(True)
+        SetSVSFlagsAsync(True)
         '//by default
         m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsXML
         m_speakFlags = m_speakFlags Or SpeechVoiceSpeakFlags.SVSFIsNotXML
@@ -29,7 +29,7 @@ Partial Public Class CLSVoice
     ''' <summary>
     ''' Keeps exactly one of IsXML and IsNotXML set in m_speakFlags, whichever it was before.
     ''' </summary>
-    Sub isSpFlagIsXML(ByVal SpFlagIsXMLchk As Boolean)
+    Sub SetSpFlagIsXML(ByVal SpFlagIsXMLchk As Boolean)
         On Error Resume Next
         If SpFlagIsXMLchk = False Then
             m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsXML
@@ -41,11 +41,11 @@ Partial Public Class CLSVoice
         End If
     End Sub
 
-    Sub isSpFlagPurgeBeforeSpeak(ByVal chk As Boolean)
+    Sub SetSpFlagPurgeBeforeSpeak(ByVal chk As Boolean)
         m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak)
     End Sub
 
-    Sub isSVSFlagsAsync(ByVal chk As Boolean)
+    Sub SetSVSFlagsAsync(ByVal chk As Boolean)
         m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFlagsAsync)
     End Sub
 
@@ -244,7 +244,7 @@ Partial Public Class CLSVoice
     Sub TTSSpeak(ByVal readtext As String, ByVal bPaused As Boolean, ByVal bSpeaking As Boolean)
         On Error Resume Next
 
-        ' Once the marker is seen, XML mode stays on for later calls until isSpFlagIsXML(False) or
+        ' Once the marker is seen, XML mode stays on for later calls until SetSpFlagIsXML(False) or
         ' TTSReset changes it.
         If InStr(readtext, "<set xml=true>") > 0 Then
             m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsNotXML
