@@ -19,8 +19,8 @@ Partial Public Class CLSVoice
         ' The flags are distinct bits, so adding them is the same as Or-ing them.
         m_speakFlags = SpeechVoiceSpeakFlags.SVSFIsNotXML + SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak + _
                             SpeechVoiceSpeakFlags.SVSFlagsAsync
-        isSpFlagPurgeBeforeSpeak(True)
-        isSVSFlagsAsync(True)
+        SetSpFlagPurgeBeforeSpeak(True)
+        SetSVSFlagsAsync(True)
         '//by default
         m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsXML
         m_speakFlags = m_speakFlags Or SpeechVoiceSpeakFlags.SVSFIsNotXML
@@ -29,7 +29,7 @@ Partial Public Class CLSVoice
     ''' <summary>
     ''' Keeps exactly one of IsXML and IsNotXML set in m_speakFlags, whichever it was before.
     ''' </summary>
-    Sub isSpFlagIsXML(ByVal SpFlagIsXMLchk As Boolean)
+    Sub SetSpFlagIsXML(ByVal SpFlagIsXMLchk As Boolean)
         On Error Resume Next
         If SpFlagIsXMLchk = False Then
             m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsXML
@@ -41,11 +41,11 @@ Partial Public Class CLSVoice
         End If
     End Sub
 
-    Sub isSpFlagPurgeBeforeSpeak(ByVal chk As Boolean)
+    Sub SetSpFlagPurgeBeforeSpeak(ByVal chk As Boolean)
         m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFPurgeBeforeSpeak)
     End Sub
 
-    Sub isSVSFlagsAsync(ByVal chk As Boolean)
+    Sub SetSVSFlagsAsync(ByVal chk As Boolean)
         m_speakFlags = SetOrClearFlag(chk, m_speakFlags, SpeechVoiceSpeakFlags.SVSFlagsAsync)
     End Sub
 
@@ -162,10 +162,10 @@ Partial Public Class CLSVoice
     End Structure
     ''' <summary>
     ''' Groups voices by the first language ID of each voice, in first-seen order. descrs, names and
-    ''' langauges come from separate enumerations of the same list and are indexed together.
+    ''' languages come from separate enumerations of the same list and are indexed together.
     ''' </summary>
     Function GetVoiceList() As VoiceList()
-        Dim descrs(), langauges(), names() As String, VM() As Hashtable = Nothing
+        Dim descrs(), languages(), names() As String, VM() As Hashtable = Nothing
         Dim VL() As VoiceList
         Dim i As Short
         Dim k, q As Integer
@@ -173,28 +173,28 @@ Partial Public Class CLSVoice
         descrs = Split(GetVoiceDescription, ";")
         names = Split(GetVoiceNames, ";")
         'gracefully handles cases when no voice is installed
-        langauges = Split(GetVoicelanguage, "@")
+        languages = Split(GetVoicelanguage, "@")
 
         If descrs(descrs.Length - 1) = "" Then ReDim Preserve descrs(descrs.Length - 2)
         If names(names.Length - 1) = "" Then ReDim Preserve names(names.Length - 2)
-        If langauges(langauges.Length - 1) = "" Then ReDim Preserve langauges(langauges.Length - 2)
+        If languages(languages.Length - 1) = "" Then ReDim Preserve languages(languages.Length - 2)
 
         ' VL starts with one blank slot, and the first new language is written into it because
         ' ReDim Preserve VL(0) keeps the size at one.
         ReDim VL(0)
         k = 0
-        For i = 0 To langauges.Length - 1
+        For i = 0 To languages.Length - 1
             Dim bHas As Boolean = False
 
             For q = 0 To VL.Length - 1
                 ' The whole list is scanned with no early exit, so a language already present is
                 ' never added twice.
-                If VL(q).languagekey = langauges(i).Split(";")(0) Then bHas = True
+                If VL(q).languagekey = languages(i).Split(";")(0) Then bHas = True
             Next
             If bHas = False Then
                 ReDim Preserve VL(k)
-                VL(k).languagekey = langauges(i).Split(";")(0)
-                VL(k).Voicelanguage = getlanguagename(langauges(i))
+                VL(k).languagekey = languages(i).Split(";")(0)
+                VL(k).Voicelanguage = getlanguagename(languages(i))
                 k = k + 1
 
             End If
@@ -206,7 +206,7 @@ Partial Public Class CLSVoice
         k = 0
         For i = 0 To descrs.Length - 1
             For q = 0 To VL.Length - 1
-                If VL(q).languagekey = langauges(i).Split(";")(0) Then
+                If VL(q).languagekey = languages(i).Split(";")(0) Then
                     If VL(q).VoiceMessage Is Nothing Then
                         ReDim VL(q).VoiceMessage(0)
                     Else
@@ -241,22 +241,20 @@ Partial Public Class CLSVoice
     ''' Calling while paused in the middle of speech resumes the current text instead of speaking
     ''' readtext.
     ''' </summary>
-    Sub TTSSpeak(ByVal readtext As String, ByVal m_bPaused As Boolean, ByVal m_bSpeaking As Boolean)
+    Sub TTSSpeak(ByVal readtext As String, ByVal bPaused As Boolean, ByVal bSpeaking As Boolean)
         On Error Resume Next
 
-        ' Once the marker is seen, XML mode stays on for later calls until isSpFlagIsXML(False) or
+        ' Once the marker is seen, XML mode stays on for later calls until SetSpFlagIsXML(False) or
         ' TTSReset changes it.
         If InStr(readtext, "<set xml=true>") > 0 Then
             m_speakFlags = m_speakFlags And Not SpeechVoiceSpeakFlags.SVSFIsNotXML
             m_speakFlags = m_speakFlags Or SpeechVoiceSpeakFlags.SVSFIsXML
         End If
 
-        If Not (m_bPaused And m_bSpeaking) Then
+        If Not (bPaused And bSpeaking) Then
 
-            Dim de As String
-            de = Me.Voice.Voice.GetDescription
             ' Voices whose description contains "22k" get 22 kHz output and all others 16 kHz.
-            If de.Contains("22k") Then
+            If Me.Voice.Voice.GetDescription.Contains("22k") Then
                 Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
             Else
                 Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT16kHz16BitMono
@@ -273,7 +271,7 @@ Partial Public Class CLSVoice
             Me.Voice.Speak(readtext, Me.m_speakFlags)
 
         End If
-        If m_bPaused = True Then Me.Voice.Resume()
+        If bPaused = True Then Me.Voice.Resume()
         Me.isSpFlagIsFilename = False
     End Sub
 
@@ -324,8 +322,7 @@ Partial Public Class CLSVoice
     ''' </summary>
     Sub Convert(ByVal filename As String, ByVal readtext As String, Optional ByVal formattype As SpeechAudioFormatType = SpeechAudioFormatType.SAFT22kHz16BitMono)
         On Error Resume Next
-        Dim de As String = Me.Voice.Voice.GetDescription
-        If de.Contains("22k") Then
+        If Me.Voice.Voice.GetDescription.Contains("22k") Then
             Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT22kHz16BitMono
         Else
             Me.Voice.AudioOutputStream.Format.Type = SpeechAudioFormatType.SAFT16kHz16BitMono
@@ -350,12 +347,12 @@ Partial Public Class CLSVoice
         Voice.AudioOutputStream = OutputStream
 
     End Sub
-    Sub SetVolume(ByVal Volum As Integer)
+    Sub SetVolume(ByVal Volume As Integer)
         On Error Resume Next
         ' Clamped to 0..100, e.g. -5 becomes 0.
-        If Volum <= 0 Then Volum = 0
-        If Volum >= 100 Then Volum = 100
-        Me.Voice.Volume = Volum
+        If Volume <= 0 Then Volume = 0
+        If Volume >= 100 Then Volume = 100
+        Me.Voice.Volume = Volume
     End Sub
 
     Sub SetSpeaker(ByVal VoiceID As Integer)
