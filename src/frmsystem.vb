@@ -38,14 +38,14 @@ Public Class frmsystem
         On Error Resume Next
         Dim cursorPos As POINTAPI
         GetCursorPos(cursorPos) ' get cursor position 
-        Dim RECT As RECT
-        GetWindowRect(hwnd, RECT) 'get window position 
+        Dim windowRect As RECT
+        GetWindowRect(hwnd, windowRect) 'get window position 
 
 
-        If (cursorPos.x <= RECT.Right + 70) And _
-            (cursorPos.x >= RECT.Left - 20) And _
-            (cursorPos.y <= (RECT.Bottom + 70)) And _
-            (cursorPos.y >= (RECT.Top - 30)) Then
+        If (cursorPos.x <= windowRect.Right + 70) And _
+            (cursorPos.x >= windowRect.Left - 20) And _
+            (cursorPos.y <= (windowRect.Bottom + 70)) And _
+            (cursorPos.y >= (windowRect.Top - 30)) Then
             Return True
         Else
             Return False
