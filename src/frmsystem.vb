@@ -88,11 +88,9 @@ Public Class frmsystem
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
 
-        Dim bPrevInstance As Boolean
         ' A second instance shows the notice and closes. Close runs frmsystem_FormClosing, which
         ' kills this process.
-        bPrevInstance = PrevInstance()
-        If bPrevInstance = True Then
+        If PrevInstance() = True Then
             FrmNotifyExist.ShowDialog()
             Me.Close()
             Exit Sub
