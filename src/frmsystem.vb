@@ -14,7 +14,7 @@ Public Class frmsystem
     Private Const WM_HOTKEY = &H312
     Dim m_lastClipboardText As String
     Dim Check As Boolean = False
-    Private g_strClipTmp As String
+    Private m_strClipTmp As String
     Public WithEvents VoiceLocal As CLSVoice
     Private strIniFilePath As String
     Dim vid As String
@@ -410,7 +410,7 @@ Public Class frmsystem
                         System.Windows.Forms.Clipboard.Clear()
                         g_bEscapeClipboard = True
                         System.Windows.Forms.Application.DoEvents()
-                        g_strClipTmp = m_lastClipboardText
+                        m_strClipTmp = m_lastClipboardText
                         ' Sends Ctrl down, C down, C up, Ctrl up (flag &H2 is key-up), so the
                         ' foreground window copies its selection. The clipboard was cleared first,
                         ' so if nothing gets copied it stays empty.
@@ -446,7 +446,7 @@ Public Class frmsystem
                             If m_bSpeaking = False Then
                                 g_bEscapeClipboard = True
                                 Application.DoEvents()
-                                g_strClipTmp = m_lastClipboardText
+                                m_strClipTmp = m_lastClipboardText
                                 System.Windows.Forms.Application.DoEvents()
                                 keybd_event(&H11S, 0, 0, 0)
                                 keybd_event(&H43S, 0, 0, 0)
@@ -615,7 +615,7 @@ Public Class frmsystem
     End Sub
     ''' <summary>
     ''' Runs 200 ms after the simulated Ctrl+C, giving the foreground program time to fill the
-    ''' clipboard. The copied text is read first, and then the text saved in g_strClipTmp is put
+    ''' clipboard. The copied text is read first, and then the text saved in m_strClipTmp is put
     ''' back. Clipboard.SetText throws on an empty string, and On Error Resume Next skips it, so the
     ''' copied selection stays on the clipboard in that case.
     ''' </summary>
@@ -624,7 +624,7 @@ Public Class frmsystem
         Timer1.Enabled = False
         getclipboardtxt()
 
-        System.Windows.Forms.Clipboard.SetText(g_strClipTmp)
+        System.Windows.Forms.Clipboard.SetText(m_strClipTmp)
         g_bEscapeClipboard = False
         m_bSpeaking = True
         If g_VoiceReaderflag = 1 Then
