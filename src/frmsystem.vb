@@ -606,11 +606,11 @@ Public Class frmsystem
 
 
         On Error Resume Next
-        Dim txtt As String = Clipboard.GetText
-        If txtt = "" Then
+        Dim txt As String = Clipboard.GetText
+        If txt = "" Then
             clipboardtext = ""
         Else
-            clipboardtext = txtt
+            clipboardtext = txt
         End If
     End Sub
     ''' <summary>
