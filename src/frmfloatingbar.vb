@@ -112,7 +112,7 @@ Public Class frmfloatingbar
         End If
     End Sub
 
-    Public Sub VoiceN_VoiceEnd()
+    Public Sub VoiceTotal_VoiceEnded()
         If Not bIsManMadeEnd AndAlso Not bneterror AndAlso m_sen < UBound(m_sens) Then
             m_sen += 1
             SpeakSentence()

@@ -234,7 +234,7 @@ Public Class frmsystem
             Case "FrmMain"
                 FrmMain.VoiceTotal_VoiceEnded()
             Case "frmfloatingbar"
-                frmfloatingbar.VoiceN_VoiceEnd()
+                frmfloatingbar.VoiceTotal_VoiceEnded()
             Case "FrmEditor"
 
         End Select
