@@ -178,48 +178,48 @@ Public Class frmminisettings
     End Sub
 
     Private Sub CMBLang_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CMBLang.SelectedIndexChanged
-        Dim vartemp As String
-        Dim findex = CMBLang.SelectedIndex
+        Dim langName As String
+        Dim langIndex = CMBLang.SelectedIndex
         CMBNetVoice.Items.Clear()
         ' g_Reader is rebuilt for every language, so its indexes line up with CMBNetVoice's items.
         ' The OK handler relies on this when it reads g_Reader(CMBNetVoice.SelectedIndex).Key.
-        ReDim g_Reader(new_arrayVoice(findex).arrayVoice.Length - 1)
-        For i = 0 To new_arrayVoice(findex).arrayVoice.Length - 1
-            Select Case new_arrayVoice(findex).languages
+        ReDim g_Reader(new_arrayVoice(langIndex).arrayVoice.Length - 1)
+        For i = 0 To new_arrayVoice(langIndex).arrayVoice.Length - 1
+            Select Case new_arrayVoice(langIndex).languages
                 Case "en_us"
-                    vartemp = "US English, "
+                    langName = "US English, "
                 Case "en_uk"
-                    vartemp = "UK English, "
+                    langName = "UK English, "
                 Case "de_de"
-                    vartemp = "German, "
+                    langName = "German, "
                 Case "fr_fr"
-                    vartemp = "French, "
+                    langName = "French, "
                 Case "ar_ar"
-                    vartemp = "Arabic, "
+                    langName = "Arabic, "
                 Case "fr_ca"
-                    vartemp = "Canadian French, "
+                    langName = "Canadian French, "
                 Case "it_it"
-                    vartemp = "Italian, "
+                    langName = "Italian, "
                 Case "pt_pt"
-                    vartemp = "Portuguese, "
+                    langName = "Portuguese, "
                 Case "zh_cn"
-                    vartemp = "Chinese, "
+                    langName = "Chinese, "
                 Case "ja_jp"
-                    vartemp = "Japanese, "
+                    langName = "Japanese, "
                 Case "sv_se"
-                    vartemp = "Swedish, "
+                    langName = "Swedish, "
                 Case "es_us"
-                    vartemp = "US Spanish, "
+                    langName = "US Spanish, "
             End Select
-            g_Reader(i).Key = new_arrayVoice(findex).arrayVoice(i).voiceindex
-            g_Reader(i).FullName = new_arrayVoice(findex).arrayVoice(i).voicename
+            g_Reader(i).Key = new_arrayVoice(langIndex).arrayVoice(i).voiceindex
+            g_Reader(i).FullName = new_arrayVoice(langIndex).arrayVoice(i).voicename
             ' Worked example: for de_de, a voicename of "Anna, HQ 22k, female" becomes "Anna,
             ' female" after the replaces. The split keeps "Anna", so ShowName is "German, Anna". A
-            ' language code not listed leaves vartemp as Nothing, and only the name is shown.
-            g_Reader(i).ShowName = vartemp & new_arrayVoice(findex).arrayVoice(i).voicename.Replace("DTNV 1.4", "").Replace("HQ 22k, ", "").Replace("HD 22k, ", "").Split(",")(0)
-            g_Reader(i).Name = new_arrayVoice(findex).arrayVoice(i).voicename
-            g_Reader(i).vlock = new_arrayVoice(findex).arrayVoice(i).vlock
-            g_Reader(i).vgender = new_arrayVoice(findex).arrayVoice(i).vgender
+            ' language code not listed leaves langName as Nothing, and only the name is shown.
+            g_Reader(i).ShowName = langName & new_arrayVoice(langIndex).arrayVoice(i).voicename.Replace("DTNV 1.4", "").Replace("HQ 22k, ", "").Replace("HD 22k, ", "").Split(",")(0)
+            g_Reader(i).Name = new_arrayVoice(langIndex).arrayVoice(i).voicename
+            g_Reader(i).vlock = new_arrayVoice(langIndex).arrayVoice(i).vlock
+            g_Reader(i).vgender = new_arrayVoice(langIndex).arrayVoice(i).vgender
             CMBNetVoice.Items.Add(g_Reader(i).ShowName)
         Next
         ' The saved voice index is restored only when the saved language is reselected. Any other
