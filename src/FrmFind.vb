@@ -2,7 +2,7 @@ Public Class FrmFind
 
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         ' Any runtime error is shown in a message box and ends the handler.
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         '------------------------------
         'NOTE: Different versions OF
         'Richedit use different
@@ -49,14 +49,14 @@ Public Class FrmFind
             End If
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
     Private Sub cmdReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReplace.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' 'If AT least one of the checkboxes are checked then
         ' 'you need to perform a check before find;
         ' 'Otherwise just clicking find enough would find the 
@@ -69,11 +69,11 @@ Err_Renamed:
         End If
 
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub cmdReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReplaceAll.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim replCount As Integer
         '----------------------------------
         'Make sure you don't enter an
@@ -113,7 +113,7 @@ Err_Renamed:
         End With
 
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub FrmFind_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
