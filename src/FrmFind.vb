@@ -14,8 +14,8 @@ Public Class FrmFind
         Dim findoption As Integer = Nothing
         ' These add RichTextBoxFinds flags: 2 is WholeWord and 4 is MatchCase, so both checked
         ' gives 6.
-        If chkWholeWord.Checked Then findoption = CInt(findoption) + 2
-        If chkMatchCase.Checked Then findoption = CInt(findoption) + 4
+        If chkWholeWord.Checked Then findoption = findoption + 2
+        If chkMatchCase.Checked Then findoption = findoption + 4
         ' " Finds first occurance of the text in TxtFind.Text.
         ' "Result is -1 if text is not found.
         Dim findResult As Long
@@ -83,8 +83,8 @@ ErrHandler:
         If TxtFind.Text = "" Then Exit Sub
         Dim start As Long
         Dim findoption As Integer = Nothing
-        If chkWholeWord.Checked Then findoption = CInt(findoption) + 2
-        If chkMatchCase.Checked Then findoption = CInt(findoption) + 4
+        If chkWholeWord.Checked Then findoption = findoption + 2
+        If chkMatchCase.Checked Then findoption = findoption + 4
         replCount = 0
         start = 0
         With FrmMain
@@ -102,7 +102,7 @@ ErrHandler:
                 ' Setting SelectedText leaves the caret after the inserted text with no selection.
                 ' The next search therefore skips the replacement, even if it contains the search
                 ' text.
-                start = CInt(.RchText.SelectionStart + .RchText.SelectionLength)
+                start = .RchText.SelectionStart + .RchText.SelectionLength
             Loop
             ' When nothing was replaced, no message is shown.
             If replCount > 0 Then
