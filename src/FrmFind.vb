@@ -14,8 +14,8 @@ Public Class FrmFind
         Dim findoption As Integer = Nothing
         ' These add RichTextBoxFinds flags: 2 is WholeWord and 4 is MatchCase, so both checked
         ' gives 6.
-        If chkWholeWord.Checked Then findoption = findoption + 2
-        If chkMatchCase.Checked Then findoption = findoption + 4
+        If chkWholeWord.Checked Then findoption = findoption + RichTextBoxFinds.WholeWord
+        If chkMatchCase.Checked Then findoption = findoption + RichTextBoxFinds.MatchCase
         ' " Finds first occurance of the text in TxtFind.Text.
         ' "Result is -1 if text is not found.
         Dim findResult As Long
@@ -83,8 +83,8 @@ ErrHandler:
         If TxtFind.Text = "" Then Exit Sub
         Dim start As Long
         Dim findoption As Integer = Nothing
-        If chkWholeWord.Checked Then findoption = findoption + 2
-        If chkMatchCase.Checked Then findoption = findoption + 4
+        If chkWholeWord.Checked Then findoption = findoption + RichTextBoxFinds.WholeWord
+        If chkMatchCase.Checked Then findoption = findoption + RichTextBoxFinds.MatchCase
         replCount = 0
         start = 0
         With FrmMain
