@@ -414,10 +414,10 @@ Public Class frmsystem
                         ' Sends Ctrl down, C down, C up, Ctrl up (flag &H2 is key-up), so the
                         ' foreground window copies its selection. The clipboard was cleared first,
                         ' so if nothing gets copied it stays empty.
-                        keybd_event(&H11S, 0, 0, 0)
-                        keybd_event(&H43S, 0, 0, 0)
-                        keybd_event(&H43S, 0, &H2S, 0)
-                        keybd_event(&H11S, 0, &H2S, 0)
+                        keybd_event(Keys.ControlKey, 0, 0, 0)
+                        keybd_event(Keys.C, 0, 0, 0)
+                        keybd_event(Keys.C, 0, &H2S, 0)
+                        keybd_event(Keys.ControlKey, 0, &H2S, 0)
                         ' Timer3 waits 200 ms for the copy to land before opening frmmp3update.
                         Timer3.Enabled = True
 
@@ -448,10 +448,10 @@ Public Class frmsystem
                                 Application.DoEvents()
                                 m_strClipTmp = m_lastClipboardText
                                 System.Windows.Forms.Application.DoEvents()
-                                keybd_event(&H11S, 0, 0, 0)
-                                keybd_event(&H43S, 0, 0, 0)
-                                keybd_event(&H43S, 0, &H2S, 0)
-                                keybd_event(&H11S, 0, &H2S, 0)
+                                keybd_event(Keys.ControlKey, 0, 0, 0)
+                                keybd_event(Keys.C, 0, 0, 0)
+                                keybd_event(Keys.C, 0, &H2S, 0)
+                                keybd_event(Keys.ControlKey, 0, &H2S, 0)
                                 Timer1.Enabled = True
                                 System.Windows.Forms.Application.DoEvents()
                             Else
