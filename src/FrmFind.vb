@@ -2,7 +2,7 @@ Public Class FrmFind
 
     Private Sub cmdFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFind.Click
         ' Any runtime error is shown in a message box and ends the handler.
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         '------------------------------
         'NOTE: Different versions OF
         'Richedit use different
@@ -14,8 +14,8 @@ Public Class FrmFind
         Dim findoption As Integer = Nothing
         ' These add RichTextBoxFinds flags: 2 is WholeWord and 4 is MatchCase, so both checked
         ' gives 6.
-        If chkWholeWord.Checked Then findoption = CInt(findoption) + 2
-        If chkMatchCase.Checked Then findoption = CInt(findoption) + 4
+        If chkWholeWord.Checked Then findoption = findoption + RichTextBoxFinds.WholeWord
+        If chkMatchCase.Checked Then findoption = findoption + RichTextBoxFinds.MatchCase
         ' " Finds first occurance of the text in TxtFind.Text.
         ' "Result is -1 if text is not found.
         Dim findResult As Long
@@ -49,14 +49,14 @@ Public Class FrmFind
             End If
         End If
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Me.Close()
     End Sub
     Private Sub cmdReplace_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReplace.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         ' 'If AT least one of the checkboxes are checked then
         ' 'you need to perform a check before find;
         ' 'Otherwise just clicking find enough would find the 
@@ -69,11 +69,11 @@ Err_Renamed:
         End If
 
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub cmdReplaceAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdReplaceAll.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
         Dim replCount As Integer
         '----------------------------------
         'Make sure you don't enter an
@@ -83,8 +83,8 @@ Err_Renamed:
         If TxtFind.Text = "" Then Exit Sub
         Dim start As Long
         Dim findoption As Integer = Nothing
-        If chkWholeWord.Checked Then findoption = CInt(findoption) + 2
-        If chkMatchCase.Checked Then findoption = CInt(findoption) + 4
+        If chkWholeWord.Checked Then findoption = findoption + RichTextBoxFinds.WholeWord
+        If chkMatchCase.Checked Then findoption = findoption + RichTextBoxFinds.MatchCase
         replCount = 0
         start = 0
         With FrmMain
@@ -102,7 +102,7 @@ Err_Renamed:
                 ' Setting SelectedText leaves the caret after the inserted text with no selection.
                 ' The next search therefore skips the replacement, even if it contains the search
                 ' text.
-                start = CInt(.RchText.SelectionStart + .RchText.SelectionLength)
+                start = .RchText.SelectionStart + .RchText.SelectionLength
             Loop
             ' When nothing was replaced, no message is shown.
             If replCount > 0 Then
@@ -113,7 +113,7 @@ Err_Renamed:
         End With
 
         Exit Sub
-Err_Renamed:
+ErrHandler:
         MsgBox(Err.Description, MsgBoxStyle.OkOnly, "DallaRix")
     End Sub
     Private Sub FrmFind_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load

@@ -14,7 +14,7 @@ Public Class frmsystem
     Private Const WM_HOTKEY = &H312
     Dim m_lastClipboardText As String
     Dim Check As Boolean = False
-    Private g_strClipTmp As String
+    Private m_strClipTmp As String
     Public WithEvents VoiceLocal As CLSVoice
     Private strIniFilePath As String
     Dim vid As String
@@ -38,14 +38,14 @@ Public Class frmsystem
         On Error Resume Next
         Dim cursorPos As POINTAPI
         GetCursorPos(cursorPos) ' get cursor position 
-        Dim RECT As RECT
-        GetWindowRect(hwnd, RECT) 'get window position 
+        Dim windowRect As RECT
+        GetWindowRect(hwnd, windowRect) 'get window position 
 
 
-        If (cursorPos.x <= RECT.Right + 70) And _
-            (cursorPos.x >= RECT.Left - 20) And _
-            (cursorPos.y <= (RECT.Bottom + 70)) And _
-            (cursorPos.y >= (RECT.Top - 30)) Then
+        If (cursorPos.x <= windowRect.Right + 70) And _
+            (cursorPos.x >= windowRect.Left - 20) And _
+            (cursorPos.y <= (windowRect.Bottom + 70)) And _
+            (cursorPos.y >= (windowRect.Top - 30)) Then
             Return True
         Else
             Return False
@@ -88,11 +88,9 @@ Public Class frmsystem
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
 
 
-        Dim bPrevInstance As Boolean
         ' A second instance shows the notice and closes. Close runs frmsystem_FormClosing, which
         ' kills this process.
-        bPrevInstance = PrevInstance()
-        If bPrevInstance = True Then
+        If PrevInstance() = True Then
             FrmNotifyExist.ShowDialog()
             Me.Close()
             Exit Sub
@@ -236,7 +234,7 @@ Public Class frmsystem
             Case "FrmMain"
                 FrmMain.VoiceTotal_VoiceEnded()
             Case "frmfloatingbar"
-                frmfloatingbar.VoiceN_VoiceEnd()
+                frmfloatingbar.VoiceTotal_VoiceEnded()
             Case "FrmEditor"
 
         End Select
@@ -412,14 +410,14 @@ Public Class frmsystem
                         System.Windows.Forms.Clipboard.Clear()
                         g_bEscapeClipboard = True
                         System.Windows.Forms.Application.DoEvents()
-                        g_strClipTmp = m_lastClipboardText
+                        m_strClipTmp = m_lastClipboardText
                         ' Sends Ctrl down, C down, C up, Ctrl up (flag &H2 is key-up), so the
                         ' foreground window copies its selection. The clipboard was cleared first,
                         ' so if nothing gets copied it stays empty.
-                        keybd_event(&H11S, 0, 0, 0)
-                        keybd_event(&H43S, 0, 0, 0)
-                        keybd_event(&H43S, 0, &H2S, 0)
-                        keybd_event(&H11S, 0, &H2S, 0)
+                        keybd_event(Keys.ControlKey, 0, 0, 0)
+                        keybd_event(Keys.C, 0, 0, 0)
+                        keybd_event(Keys.C, 0, &H2S, 0)
+                        keybd_event(Keys.ControlKey, 0, &H2S, 0)
                         ' Timer3 waits 200 ms for the copy to land before opening frmmp3update.
                         Timer3.Enabled = True
 
@@ -448,12 +446,12 @@ Public Class frmsystem
                             If m_bSpeaking = False Then
                                 g_bEscapeClipboard = True
                                 Application.DoEvents()
-                                g_strClipTmp = m_lastClipboardText
+                                m_strClipTmp = m_lastClipboardText
                                 System.Windows.Forms.Application.DoEvents()
-                                keybd_event(&H11S, 0, 0, 0)
-                                keybd_event(&H43S, 0, 0, 0)
-                                keybd_event(&H43S, 0, &H2S, 0)
-                                keybd_event(&H11S, 0, &H2S, 0)
+                                keybd_event(Keys.ControlKey, 0, 0, 0)
+                                keybd_event(Keys.C, 0, 0, 0)
+                                keybd_event(Keys.C, 0, &H2S, 0)
+                                keybd_event(Keys.ControlKey, 0, &H2S, 0)
                                 Timer1.Enabled = True
                                 System.Windows.Forms.Application.DoEvents()
                             Else
@@ -608,16 +606,16 @@ Public Class frmsystem
 
 
         On Error Resume Next
-        Dim txtt As String = Clipboard.GetText
-        If txtt = "" Then
+        Dim txt As String = Clipboard.GetText
+        If txt = "" Then
             clipboardtext = ""
         Else
-            clipboardtext = txtt
+            clipboardtext = txt
         End If
     End Sub
     ''' <summary>
     ''' Runs 200 ms after the simulated Ctrl+C, giving the foreground program time to fill the
-    ''' clipboard. The copied text is read first, and then the text saved in g_strClipTmp is put
+    ''' clipboard. The copied text is read first, and then the text saved in m_strClipTmp is put
     ''' back. Clipboard.SetText throws on an empty string, and On Error Resume Next skips it, so the
     ''' copied selection stays on the clipboard in that case.
     ''' </summary>
@@ -626,7 +624,7 @@ Public Class frmsystem
         Timer1.Enabled = False
         getclipboardtxt()
 
-        System.Windows.Forms.Clipboard.SetText(g_strClipTmp)
+        System.Windows.Forms.Clipboard.SetText(m_strClipTmp)
         g_bEscapeClipboard = False
         m_bSpeaking = True
         If g_VoiceReaderflag = 1 Then
