@@ -135,20 +135,20 @@ Partial Public Class FrmMain
 
         ' Indexes 0 to 6 are filled, so HTRIGHT - 1 must be at least 6. These assignments sit
         ' outside the Try, so a smaller array throws to the caller.
-        Dim arrPreposition(HTRIGHT - 1) As String
+        Dim arrDelimiter(HTRIGHT - 1) As String
         Dim i As Integer
         Dim bWordFinish As Boolean = False
-        arrPreposition(0) = "."
-        arrPreposition(1) = " "
-        arrPreposition(2) = ";"
-        arrPreposition(3) = ","
-        arrPreposition(4) = "?"
-        arrPreposition(5) = "!"
-        arrPreposition(6) = """"
+        arrDelimiter(0) = "."
+        arrDelimiter(1) = " "
+        arrDelimiter(2) = ";"
+        arrDelimiter(3) = ","
+        arrDelimiter(4) = "?"
+        arrDelimiter(5) = "!"
+        arrDelimiter(6) = """"
 
         Try
             For i = 0 To 6
-                If arrPreposition(i) = chr Or chr = vbCr Then
+                If arrDelimiter(i) = chr Or chr = vbCr Then
                     bWordFinish = True
                     Exit For
                 End If
@@ -167,19 +167,19 @@ Partial Public Class FrmMain
     Private Function ISSenfinish(ByVal chr As Char) As Boolean
         ' Indexes 0 to 4 are filled, so HTRIGHT - 1 must be at least 4. As in ISWordFinish, the
         ' assignments are outside the Try.
-        Dim arrPreposition(HTRIGHT - 1) As String
+        Dim arrDelimiter(HTRIGHT - 1) As String
         Dim i As Integer
-        Dim bWordFinish As Boolean = False
-        arrPreposition(0) = "."
-        arrPreposition(1) = ";"
-        arrPreposition(2) = ","
-        arrPreposition(3) = "?"
-        arrPreposition(4) = "!"
+        Dim bSenFinish As Boolean = False
+        arrDelimiter(0) = "."
+        arrDelimiter(1) = ";"
+        arrDelimiter(2) = ","
+        arrDelimiter(3) = "?"
+        arrDelimiter(4) = "!"
 
         Try
             For i = 0 To 4
-                If arrPreposition(i) = chr Or chr = vbCr Then
-                    bWordFinish = True
+                If arrDelimiter(i) = chr Or chr = vbCr Then
+                    bSenFinish = True
                     Exit For
                 End If
             Next i
@@ -187,7 +187,7 @@ Partial Public Class FrmMain
         Catch ex As Exception
 
         End Try
-        Return bWordFinish
+        Return bSenFinish
     End Function
 
     ''' <summary>
@@ -197,23 +197,23 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Function GetWord() As String
         Dim nStart As Integer
-        Dim m_currentPos As Integer = RchText.SelectionStart
+        Dim nCurrentPos As Integer = RchText.SelectionStart
         Dim x As String = ""
         Dim y As String
         Dim t As String
         Dim j As Integer
         t = RchText.Text
-        If m_currentPos = 0 Then
+        If nCurrentPos = 0 Then
             Return ""
         End If
 
         Try
-            For j = m_currentPos To 1 Step -1
+            For j = nCurrentPos To 1 Step -1
                 y = t.Substring(j - 1, 1)
                 ' A line feed directly before the caret is stepped over, so a caret at the start
                 ' of a new line reaches back into the previous line. The returned text then ends
                 ' with that line feed.
-                If y = vbLf And j = m_currentPos Then
+                If y = vbLf And j = nCurrentPos Then
 
                 ElseIf y = vbLf Or ISWordFinish(y) Then
                     nStart = j
@@ -226,7 +226,7 @@ Partial Public Class FrmMain
             Next j
             ' j counts from 1 while Substring counts from 0, so nStart is the index just past the
             ' delimiter.
-            x = t.Substring(nStart, m_currentPos - nStart)
+            x = t.Substring(nStart, nCurrentPos - nStart)
         Catch ex As Exception
 
         End Try
@@ -240,20 +240,20 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Function GetSen() As String
         Dim nStart As Integer
-        Dim m_currentPos As Integer = RchText.SelectionStart
+        Dim nCurrentPos As Integer = RchText.SelectionStart
         Dim x As String = ""
         Dim y As String
         Dim t As String
         Dim j As Integer
         t = RchText.Text
-        If m_currentPos = 0 Then
+        If nCurrentPos = 0 Then
             Return ""
         End If
 
         Try
-            For j = m_currentPos To 1 Step -1
+            For j = nCurrentPos To 1 Step -1
                 y = t.Substring(j - 1, 1)
-                If y = vbLf And j = m_currentPos Then
+                If y = vbLf And j = nCurrentPos Then
 
                 ElseIf y = vbLf Or ISSenfinish(y) Then
                     nStart = j
@@ -262,7 +262,7 @@ Partial Public Class FrmMain
                     nStart = 0
                 End If
             Next j
-            x = t.Substring(nStart, m_currentPos - nStart)
+            x = t.Substring(nStart, nCurrentPos - nStart)
         Catch ex As Exception
 
         End Try
