@@ -314,7 +314,6 @@ Partial Public Class FrmMain
     ''' still empty.
     ''' </summary>
     Private Sub RchText_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RchText.TextChanged
-        Dim UndoValue As Integer
         ' While g_isbackgroundcolor is True, a change is neither counted as an edit nor undone.
         If g_isbackgroundcolor = True Then
             Exit Sub
@@ -327,10 +326,9 @@ Partial Public Class FrmMain
                 bIsTextChanged = False
             End If
 
-            UndoValue = UNDO
             ' When UNDO is 1, this change is reverted once: UNDO goes back to 0 before the undo
             ' raises TextChanged again.
-            If UndoValue = 1 Then
+            If UNDO = 1 Then
                 UNDO = 0
                 RchText.Undo()
             End If
@@ -361,7 +359,7 @@ Partial Public Class FrmMain
         On Error Resume Next
         ' Grows the font by 2 points in the same family. Only name and size are passed, so the new
         ' font has regular style.
-        RchText.Font = New Font(RchText.Font.Name, CSng(RchText.Font.Size + 2))
+        RchText.Font = New Font(RchText.Font.Name, RchText.Font.Size + 2)
         ' Stores the size the box actually ended up with, including when the change was rejected.
         g_strFontSize = RchText.Font.Size
     End Sub
@@ -370,7 +368,7 @@ Partial Public Class FrmMain
         ' Font rejects a size of 0 or less. At 2 points the shrink throws, On Error Resume Next
         ' skips the assignment, and the font stays at 2.
         On Error Resume Next
-        RchText.Font = New Font(RchText.Font.Name, CSng(RchText.Font.Size - 2))
+        RchText.Font = New Font(RchText.Font.Name, RchText.Font.Size - 2)
         g_strFontSize = RchText.Font.Size
     End Sub
 
