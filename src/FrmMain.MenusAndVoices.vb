@@ -60,7 +60,7 @@ Partial Public Class FrmMain
         Dim sel As Integer
         Dim i, its As Integer
 
-        Dim cuit As System.Windows.Forms.ToolStripMenuItem
+        Dim clickedItem As System.Windows.Forms.ToolStripMenuItem
 
         its = ContextMenuStrip6.Items.Count
         ' Finds the clicked item's index.
@@ -73,11 +73,11 @@ Partial Public Class FrmMain
         Next
 
         ' The item found must be a ToolStripMenuItem for this assignment to succeed.
-        cuit = ContextMenuStrip6.Items(sel)
+        clickedItem = ContextMenuStrip6.Items(sel)
 
-        If cuit.Checked = True Then
+        If clickedItem.Checked = True Then
 
-            cuit.Checked = False
+            clickedItem.Checked = False
 
             Select Case sel
 
@@ -103,7 +103,7 @@ Partial Public Class FrmMain
             End Select
 
 
-            cuit.Checked = True
+            clickedItem.Checked = True
 
         End If
 
@@ -291,22 +291,22 @@ Partial Public Class FrmMain
     Private Sub CMS_languages_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles CMS_languages.ItemClicked
         Dim i, j, k As Integer
 
-        Dim cuit As ToolStripMenuItem
+        Dim menuItem As ToolStripMenuItem
 
         For i = 0 To CMS_languages.Items.Count - 1
 
-            cuit = CMS_languages.Items(i)
+            menuItem = CMS_languages.Items(i)
 
-            If cuit.Selected = True Then
+            If menuItem.Selected = True Then
 
-                cuit.Checked = True
-                cuit.Font = New Font(cuit.Font, FontStyle.Bold)
+                menuItem.Checked = True
+                menuItem.Font = New Font(menuItem.Font, FontStyle.Bold)
                 j = i
 
             Else
 
-                cuit.Font = New Font(cuit.Font, FontStyle.Regular)
-                cuit.Checked = False
+                menuItem.Font = New Font(menuItem.Font, FontStyle.Regular)
+                menuItem.Checked = False
 
             End If
 
