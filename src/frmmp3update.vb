@@ -71,9 +71,9 @@ Public Class frmmp3update
         End If
     End Sub
 
-    Private Sub getAudioCallback(ByVal isAuido As Boolean, ByVal info As String)
+    Private Sub getAudioCallback(ByVal isAudio As Boolean, ByVal info As String)
         cmdConvert.Enabled = True
-        If isAuido Then
+        If isAudio Then
             lblPath.Text = "Saved to: " & info
         Else
             lblPath.Text = ""
