@@ -138,7 +138,7 @@ Module Modglobal
     Public Const BUTTONHEIGHT As Integer = 36
     Public Const COLSINROW As Integer = 4
     Public isReading As Boolean
-    Public isbofang As Boolean
+    Public isPlaying As Boolean
 
     Public Sub tj()
         Try

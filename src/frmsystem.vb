@@ -242,7 +242,7 @@ Public Class frmsystem
     End Sub
 
     Private Sub VoiceTotal_VoiceStarted(ByVal vid As String) Handles VoiceTotal.VoiceStarted
-        isbofang = True
+        isPlaying = True
         Select Case g_FrmName
             Case "FrmMain"
                 FrmMain.VoiceTotal_VoiceStarted()
