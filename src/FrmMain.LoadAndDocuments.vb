@@ -94,8 +94,8 @@ Partial Public Class FrmMain
         SetFont()
         PictureBox22.Image = System.Drawing.Image.FromFile(System.Windows.Forms.Application.StartupPath + "/picture/tools/na11_main_unfold01.png")
         Panel44allshow = False
-        ' Puts Panel44 335 pixels in from Panel11's width, shifted by luocha.
-        Panel44.Left = (Panel11.Width - 335) + luocha
+        ' Puts Panel44 335 pixels in from Panel11's width, shifted by panelOffset.
+        Panel44.Left = (Panel11.Width - 335) + panelOffset
         If g_isactive Then
             Panelnetvoice.Visible = True
             Panelnoreg.Visible = False

@@ -593,17 +593,17 @@ Partial Public Class FrmMain
 
     Private Sub PictureBox22_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox22.Click
         ' Toggles Panel44 between two left positions 180 pixels apart. With Panel11 900 wide and
-        ' luocha "0", it sits at 385 when fully shown and at 565 when folded.
+        ' panelOffset "0", it sits at 385 when fully shown and at 565 when folded.
         If Panel44allshow = True Then
             PictureBox22.Image = Image.FromFile(Application.StartupPath + "/picture/tools/na11_main_unfold01.png")
             Panel44allshow = False
-            ' luocha is a String that Visual Basic adds as a number here, so it must hold numeric
+            ' panelOffset is a String that Visual Basic adds as a number here, so it must hold numeric
             ' text or this assignment throws.
-            Panel44.Left = Panel11.Width - 335 + luocha
+            Panel44.Left = Panel11.Width - 335 + panelOffset
         Else
             PictureBox22.Image = Image.FromFile(Application.StartupPath + "/picture/tools/na11_main_fold01.png")
             Panel44allshow = True
-            Panel44.Left = Panel11.Width - 515 + luocha
+            Panel44.Left = Panel11.Width - 515 + panelOffset
         End If
     End Sub
 
@@ -742,7 +742,7 @@ Partial Public Class FrmMain
     ''' <summary>
     ''' Stored as the text "0". PictureBox22_Click adds it numerically to panel positions.
     ''' </summary>
-    Private luocha As String = 0
+    Private panelOffset As String = 0
 
     Public g_sampleplay_1 As Boolean = False
     Public g_sampleplay_2 As Boolean = False

@@ -201,17 +201,17 @@ Partial Public Class FrmMain
             ' Panel46 is right-aligned in Panel11; with Panel11 800 wide and Panel46 40 wide, Left
             ' is 760. Panel47 and Panel44 then sit to its left in that order.
             Panel46.Left = Panel11.Width - Panel46.Width
-            luocha = CStr(0)
+            panelOffset = CStr(0)
         ElseIf xtype = 1 Then
-            ' luocha holds the width freed compared with the 194-pixel layout: 194 - 40 = 154
+            ' panelOffset holds the width freed compared with the 194-pixel layout: 194 - 40 = 154
             ' here, 194 - 75 = 119 below, and 0 for the full layout.
-            luocha = CStr(154)
+            panelOffset = CStr(154)
             Panel46.Width = 40
             Panel46.Left = Panel11.Width - Panel46.Width
             Panel47.Left = Panel46.Left - Panel47.Width
             Panel44.Left = Panel11.Width - Panel46.Width - Panel47.Width - Panel44.Width
         ElseIf xtype = 2 Then
-            luocha = CStr(119)
+            panelOffset = CStr(119)
             Panel46.Width = 75
             Panel46.Left = Panel11.Width - Panel46.Width
             Panel47.Left = Panel46.Left - Panel47.Width
