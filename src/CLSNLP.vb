@@ -128,9 +128,9 @@ Public Class CLSNLP
         ' skipped and the function goes on with whatever values were set.
         On Error Resume Next
         If writeColor Then
-            ' The old highlight is cleared before the new range is worked out, because ReturnColor
-            ' uses m_LastStartPos/m_LastEndPos and GetColor overwrites them.
-            ReturnColor(rch)
+            ' The old highlight is cleared before the new range is worked out, because ClearHighlight
+            ' uses m_LastStartPos/m_LastEndPos and PaintHighlight overwrites them.
+            ClearHighlight(rch)
         End If
         Dim i As Integer, j As Integer
         Dim strSentence As String
@@ -316,7 +316,7 @@ continuefor:
         End Select
 afterfirstfor:
         If writeColor Then
-            GetColor(rch)
+            PaintHighlight(rch)
         ElseIf Forward_or_Backward = "Forward" Then
             ' The range found moves to LastlstReadStart/LastlstReadEnd and the kept values return.
             i = m_StartPos
@@ -341,11 +341,11 @@ afterfirstfor:
     End Function
 
     ''' <summary>
-    ''' The range is stored as the last highlight so the next ReturnColor clears exactly it;
+    ''' The range is stored as the last highlight so the next ClearHighlight clears exactly it;
     ''' SelectionLength is set back to 0 so the caret stays at m_StartPos with nothing visibly
     ''' selected.
     ''' </summary>
-    Public Sub GetColor(ByVal rch As RichTextBox)
+    Public Sub PaintHighlight(ByVal rch As RichTextBox)
         On Error Resume Next
         g_isbackgroundcolor = True
         rch.SelectionStart = m_StartPos
@@ -355,7 +355,7 @@ afterfirstfor:
         m_LastEndPos = m_EndPos
         rch.SelectionLength = 0
     End Sub
-    Public Sub ReturnColor(ByVal rch As RichTextBox)
+    Public Sub ClearHighlight(ByVal rch As RichTextBox)
         On Error Resume Next
         g_isbackgroundcolor = True
         rch.SelectionStart = m_LastStartPos

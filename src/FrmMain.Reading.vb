@@ -29,7 +29,7 @@ Partial Public Class FrmMain
             If CLSTestPrepare.IsStringUnreadable(Microsoft.VisualBasic.Right(RchText.Text, RchText.Text.Length - RchText.SelectionStart)) Then
                 iStart = 0
             End If
-            g_PE.ReturnColor(RchText)
+            g_PE.ClearHighlight(RchText)
             Select Case g_strReadBy
                 Case "sentence"
 
@@ -59,7 +59,7 @@ Partial Public Class FrmMain
                 ' For the local voice, the passage comes from NowDuan, replacing the nowStr result
                 ' above. strIndex is used only by the online voice.
                 strNow = g_PE.NowDuan(Me.RchText, iStart)
-                g_PE.GetColor(Me.RchText)
+                g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strNow))
             Else
@@ -113,17 +113,17 @@ Partial Public Class FrmMain
         On Error Resume Next
         If g_VoiceReaderflag = 0 Then
             Me.RchText.Focus()
-            ' The caret is captured before ForceEnd and ReturnColor run, and the previous passage
+            ' The caret is captured before ForceEnd and ClearHighlight run, and the previous passage
             ' is located from it.
             Dim iSplStart As Long = Me.RchText.SelectionStart
             ForceEnd()
             OperationBtnState()
             Dim strPrev As String
-            g_PE.ReturnColor(Me.RchText)
+            g_PE.ClearHighlight(Me.RchText)
             strPrev = g_PE.PrevDuan(Me.RchText, iSplStart)
             ' An empty previous passage ends reading instead of speaking.
             If Trim(strPrev) <> "" Then
-                g_PE.GetColor(Me.RchText)
+                g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strPrev))
                 isReading = True
@@ -136,12 +136,12 @@ Partial Public Class FrmMain
             ForceEnd()
             OperationBtnState()
             Dim strPrev As String
-            g_PE.ReturnColor(Me.RchText)
+            g_PE.ClearHighlight(Me.RchText)
             strPrev = g_PE.PrevDuan(Me.RchText, iSplStart)
             ' strIndex starts from g_PE.m_EndPos as it stands after PrevDuan.
             Dim strIndex As String = g_PE.nowStr(Me.RchText, g_PE.m_EndPos, "Backward", False)
             If Trim(strPrev) <> "" Then
-                g_PE.GetColor(Me.RchText)
+                g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.VoiceTotal.firstflag = True
                 g_oldreader = g_nSpeed
@@ -162,11 +162,11 @@ Partial Public Class FrmMain
             ForceEnd()
             OperationBtnState()
             Dim strNext As String
-            g_PE.ReturnColor(Me.RchText)
+            g_PE.ClearHighlight(Me.RchText)
             strNext = g_PE.NextDuan(Me.RchText, iSplStart)
             ' An empty next passage ends reading instead of speaking.
             If Trim(strNext) <> "" Then
-                g_PE.GetColor(Me.RchText)
+                g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strNext))
                 isReading = True
@@ -179,12 +179,12 @@ Partial Public Class FrmMain
             ForceEnd()
             OperationBtnState()
             Dim strNext As String
-            g_PE.ReturnColor(Me.RchText)
+            g_PE.ClearHighlight(Me.RchText)
             strNext = g_PE.NextDuan(Me.RchText, iSplStart)
             ' strIndex starts from g_PE.m_EndPos as it stands after NextDuan.
             Dim strIndex As String = g_PE.nowStr(Me.RchText, g_PE.m_EndPos, "Backward", False)
             If Trim(strNext) <> "" Then
-                g_PE.GetColor(Me.RchText)
+                g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.VoiceTotal.firstflag = True
                 g_oldreader = g_nSpeed
@@ -231,7 +231,7 @@ Partial Public Class FrmMain
                 If m_bPaused Then
                 End If
                 m_bPaused = False
-                g_PE.ReturnColor(Me.RchText)
+                g_PE.ClearHighlight(Me.RchText)
                 ' For the online voice, the buttons are reset here rather than in an ended event.
                 My.Forms.frmsystem.VoiceTotal_VoiceStop("")
             End If
@@ -420,17 +420,17 @@ Partial Public Class FrmMain
 
     Private Sub ManMadeEnd()
         If g_VoiceReaderflag = 0 Then
-            g_PE.ReturnColor(Me.RchText)
+            g_PE.ClearHighlight(Me.RchText)
             StopBtnState()
             ' Clearing the flag lets the next natural end of speech advance to the following
             ' passage.
             bIsManMadeEnd = False
         Else
-            ' While paused, ReturnColor is skipped, so the highlight still marks where reading
+            ' While paused, ClearHighlight is skipped, so the highlight still marks where reading
             ' stopped.
             If m_bPaused Then
             Else
-                g_PE.ReturnColor(Me.RchText)
+                g_PE.ClearHighlight(Me.RchText)
             End If
             StopBtnState()
             bIsManMadeEnd = False
@@ -514,12 +514,12 @@ Partial Public Class FrmMain
             If bIsManMadeEnd Then
                 ManMadeEnd()
             Else
-                g_PE.ReturnColor(Me.RchText)
+                g_PE.ClearHighlight(Me.RchText)
                 ' The next local passage starts from g_PE.laststartpos. An empty result ends
                 ' reading.
                 strNext = g_PE.NextDuan(Me.RchText, g_PE.laststartpos)
                 If Trim(strNext) <> "" Then
-                    g_PE.GetColor(Me.RchText)
+                    g_PE.PaintHighlight(Me.RchText)
                     Application.DoEvents()
                     My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strNext))
                     isReading = True
@@ -533,7 +533,7 @@ Partial Public Class FrmMain
             If bneterror Then
                 If m_bPaused Then
                 Else
-                    g_PE.ReturnColor(Me.RchText)
+                    g_PE.ClearHighlight(Me.RchText)
                 End If
                 StopBtnState()
             Else
