@@ -733,7 +733,7 @@ Partial Public Class FrmMain
     Public teshuflag As Integer = 0
     Public nocomboread As Integer = 0
     Public ConverttoMini As Boolean = False
-    Private existflag As Boolean = False
+    Private exitflag As Boolean = False
     Private bIsMax As Boolean = False
     Public currentpanel As Integer = 0
     Private _resizeDir As ResizeDirection = ResizeDirection.None

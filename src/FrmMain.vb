@@ -220,9 +220,9 @@ Partial Public Class FrmMain
     End Sub
 
     Private Sub FrmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' existflag is set below before the app-wide exit runs, so any later close of this form
+        ' exitflag is set below before the app-wide exit runs, so any later close of this form
         ' skips the prompt and the shutdown steps.
-        If existflag Then Exit Sub
+        If exitflag Then Exit Sub
         Try
             ' A close made to switch to the mini view skips the prompt and shutdown, and clears
             ' ConverttoMini so the next close behaves normally.
@@ -255,14 +255,14 @@ Partial Public Class FrmMain
                         Case MsgBoxResult.No
 
                         Case MsgBoxResult.Cancel
-                            ' Returning before existflag is set keeps the form open and lets a
+                            ' Returning before exitflag is set keeps the form open and lets a
                             ' later close prompt again.
                             e.Cancel = True
                             Return
                     End Select
                 End If
 
-                existflag = True
+                exitflag = True
                 g_strLastDoc = m_Currentfile
                 g_bMainFormFlag = False
                 bIsManMadeEnd = True
