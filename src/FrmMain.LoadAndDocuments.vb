@@ -562,7 +562,7 @@ Partial Public Class FrmMain
     Private Sub PictureBox9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox9.Click
     End Sub
 
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblReader.Click
+    Private Sub lblReader_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblReader.Click
         ' Opening the voice list resets g_noChangeComboflag each time.
         g_noChangeComboflag = 0
         picnotice.Visible = False

@@ -29,10 +29,10 @@ Public Class ConvertAudioTests
         Dim service As New Service()
         Dim f As frmmp3update = Nothing
         Try
-            App.Raise(main, "Label1_Click")
+            App.Raise(main, "lblReader_Click")
             App.Ui(Sub() main.CombLocal.SelectedIndex = 3)
             App.Raise(main, "picfreevoice_Click")
-            App.Raise(main, "Label1_Click")
+            App.Raise(main, "lblReader_Click")
             App.Ui(Sub() main.CMBnetvoice.SelectedIndex = 1)
             App.Raise(main, "Pichdvoice_Click")
             f = App.Ui(Function()
@@ -65,7 +65,7 @@ Public Class ConvertAudioTests
             App.Ui(Sub()
                        If f IsNot Nothing Then f.Close()
                    End Sub)
-            App.Raise(main, "Label1_Click")
+            App.Raise(main, "lblReader_Click")
             App.Ui(Sub() main.CombLocal.SelectedIndex = 0)
             App.Raise(main, "picfreevoice_Click")
             service.Dispose()

@@ -19,7 +19,7 @@ Public Class OnlineReadingTests
                                                End SyncLock
                                            End Function
             App.Ui(Sub() main.RchText.SelectionStart = 0)
-            App.Raise(main, "Label1_Click")
+            App.Raise(main, "lblReader_Click")
             App.Ui(Sub() main.CMBnetvoice.SelectedIndex = 1)
             App.Raise(main, "Pichdvoice_Click")
             Assert.Equal("US English, Matthew", App.Ui(Function() main.lblReader.Text))
@@ -55,7 +55,7 @@ Public Class OnlineReadingTests
         Dim proxy As IWebProxy = WebRequest.DefaultWebProxy
         WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", App.FreePort())
         Try
-            App.Raise(main, "Label1_Click")
+            App.Raise(main, "lblReader_Click")
             App.Raise(main, "Pichdvoice_Click")
             For i As Integer = 1 To 3
                 App.Ui(Sub() main.RchText.SelectionStart = 0)
