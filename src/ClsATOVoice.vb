@@ -165,7 +165,7 @@ Public Class ClsATOVoice
             isdown = True
             ' Prefetches the next sentence while the current one plays. Its callback only records
             ' the file, because firstflag and empty are both false here.
-            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(secondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
+            dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, EncodeForUrl(Trim(secondsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
         Else
             ' A download is still pending, so neither sentence is finished yet.
             If isdown = True Then
@@ -176,7 +176,7 @@ Public Class ClsATOVoice
                     strmd5 = getstrMD5(firstsen, readerID, speed)
                     onlinevoicemp3 = g_MyDocument & "\audiotemp\" & strmd5 & ".mp3"
                     isdown = True
-                    dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, replaceuro(Trim(firstsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
+                    dueeTTSdownload = dueeTTS.getAudioAsync(AddressOf getAudioCallback, EncodeForUrl(Trim(firstsen)), readerID, speed, onlinevoicemp3, g_requesttoken, g_EMcode, 30000)
                 End If
             End If
             If Trim(secondsen) = "" Then
@@ -186,7 +186,7 @@ Public Class ClsATOVoice
             Else
                 ' Kept so getAudioCallback can request the second sentence once the first has
                 ' arrived.
-                nextsentence = replaceuro(Trim(secondsen))
+                nextsentence = EncodeForUrl(Trim(secondsen))
                 globalreader = readerID
                 globalspeed = speed
                 nextsentencemd5 = getstrMD5(secondsen, readerID, speed)
@@ -335,7 +335,7 @@ Public Class ClsATOVoice
     ''' other non-ASCII character into "?". Example: "It’s café" becomes "It's caf?" before URL
     ''' encoding, and the space becomes "+".
     ''' </summary>
-    Public Function replaceuro(ByVal txt As String) As String
+    Public Function EncodeForUrl(ByVal txt As String) As String
         On Error Resume Next
 
         Dim result As String = txt

@@ -59,7 +59,7 @@ Public Class frmmp3update
         Application.DoEvents()
         If g_VoiceReaderflag = 1 Then
             ' The answer arrives in getAudioCallback.
-            dueeTTS.getAudioAsync(AddressOf getAudioCallback, My.Forms.frmsystem.VoiceTotal.replaceuro(Trim(g_PE.InitReading(strText))), g_Reader(g_nMP3Reader).Key, g_nMP3Speed, strFile, g_requesttoken, g_EMcode, 30000)
+            dueeTTS.getAudioAsync(AddressOf getAudioCallback, My.Forms.frmsystem.VoiceTotal.EncodeForUrl(Trim(g_PE.InitReading(strText))), g_Reader(g_nMP3Reader).Key, g_nMP3Speed, strFile, g_requesttoken, g_EMcode, 30000)
         Else
             Dim VoiceMp3 As New CLSVoice
             VoiceMp3.SetSpeaker(CInt(g_readers(g_nMP3Reader).key))
