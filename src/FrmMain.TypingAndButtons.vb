@@ -133,9 +133,8 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Function ISWordFinish(ByVal chr As Char) As Boolean
 
-        ' Indexes 0 to 6 are filled, so HTRIGHT - 1 must be at least 6. These assignments sit
-        ' outside the Try, so a smaller array throws to the caller.
-        Dim arrDelimiter(HTRIGHT - 1) As String
+        ' Indexes 0 to 6 are filled. These assignments sit outside the Try.
+        Dim arrDelimiter(10) As String
         Dim i As Integer
         Dim bWordFinish As Boolean = False
         arrDelimiter(0) = "."
@@ -165,9 +164,8 @@ Partial Public Class FrmMain
     ''' here.
     ''' </summary>
     Private Function ISSenfinish(ByVal chr As Char) As Boolean
-        ' Indexes 0 to 4 are filled, so HTRIGHT - 1 must be at least 4. As in ISWordFinish, the
-        ' assignments are outside the Try.
-        Dim arrDelimiter(HTRIGHT - 1) As String
+        ' Indexes 0 to 4 are filled. As in ISWordFinish, the assignments are outside the Try.
+        Dim arrDelimiter(10) As String
         Dim i As Integer
         Dim bSenFinish As Boolean = False
         arrDelimiter(0) = "."
