@@ -8,7 +8,7 @@ Imports System.Diagnostics
 
 Public Class CLSNLP
     Public ReadNum As Integer
-    Public g_Pianyi As Integer
+    Public g_ReplaceOffset As Integer
     Public pos() As PosInfo = Nothing
     Public PosD() As PosDinfo
     ''' <summary>
@@ -70,7 +70,7 @@ Public Class CLSNLP
     End Property
 
     ''' <summary>
-    ''' Getsenorpar, ReadbyStr and strReadBy all share _strReadBy. The Duan functions act on
+    ''' Getsenorpar, ReadbyStr and strReadBy all share _strReadBy. The passage functions act on
     ''' "sentence" or "paragraph" only; with any other value they return Nothing or "".
     ''' </summary>
     Public Property Getsenorpar() As String
@@ -360,7 +360,7 @@ afterfirstfor:
         g_isbackgroundcolor = True
         rch.SelectionStart = m_LastStartPos
         ' One extra character is repainted so ranges whose end character is included, as in
-        ' NowDuan and NextSen, are fully cleared.
+        ' NowPassage and NextSen, are fully cleared.
         rch.SelectionLength = m_LastEndPos - m_LastStartPos + 1
         If bIsTextChanged Then
             rch.SelectionBackColor = Color.FromArgb(g_nBackColor)
@@ -838,7 +838,7 @@ afterfirstfor:
 
     ''' <summary>
     ''' CR and LF become spaces in the result, so line breaks read as word gaps. ReadNum and
-    ''' g_Pianyi are reset to 0 on every call.
+    ''' g_ReplaceOffset are reset to 0 on every call.
     ''' </summary>
     Public Function InitReading(ByVal RtText As String) As String
         On Error Resume Next
@@ -875,7 +875,7 @@ afterfirstfor:
             PosD = Nothing
         End If
         ReadNum = 0
-        g_Pianyi = 0
+        g_ReplaceOffset = 0
         Dim s As String
 
         s = Replace(AfterPosTextStr, vbCr, " ")
@@ -1035,7 +1035,7 @@ afterfirstfor:
     ''' The result is the sentence or paragraph at Pos. Mid takes end-start+1 characters, so the
     ''' character at m_EndPos is included. Pos outside 0..TextLength throws.
     ''' </summary>
-    Public Function NowDuan(ByVal rch As RichTextBox, ByVal Pos As Long) As String
+    Public Function NowPassage(ByVal rch As RichTextBox, ByVal Pos As Long) As String
         If Pos > rch.TextLength Or Pos < 0 Then
             Throw New ArgumentOutOfRangeException("pos")
 
@@ -1056,7 +1056,7 @@ afterfirstfor:
         g_Posinfo_total = g_Posinfo.Length - 1
         If g_Posinfo.Length = 0 And _strReadBy <> "paragraph" Then
             m_EndPos = nLen
-            NowDuan = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
+            NowPassage = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
             Exit Function
         End If
         If g_Posinfo.Length = 0 OrElse g_Posinfo(g_Posinfo.Length - 1) < str.Length Then
@@ -1094,7 +1094,7 @@ afterfirstfor:
                         m_EndPos = nLen
                     End If
                 End If
-                NowDuan = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
+                NowPassage = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
 
             Case "paragraph"
                 ' A paragraph ends at the first LF at or after Pos, or at the text end.
@@ -1110,7 +1110,7 @@ afterfirstfor:
                     End If
                 Next j
 parend:
-                NowDuan = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
+                NowPassage = Mid(str, m_StartPos + 1, m_EndPos - m_StartPos + 1)
 
             Case Else
 
@@ -1123,7 +1123,7 @@ parend:
     ''' from the boundary two back to just before the previous one. In paragraph mode runs of blank
     ''' lines are passed over and empty paragraphs skipped, as in nowStr.
     ''' </summary>
-    Public Function PrevDuan(ByVal rch As RichTextBox, ByVal Pos As Long) As String
+    Public Function PrevPassage(ByVal rch As RichTextBox, ByVal Pos As Long) As String
         If Pos > rch.TextLength Or Pos < 0 Then
             Throw New ArgumentOutOfRangeException("pos")
 
@@ -1197,7 +1197,7 @@ parend:
                                 For nPos = m_EndPos To 1 Step -1
                                     If str.Substring(nPos - 1, 1) = vbLf Then
                                         If IsStringUnreadable(rch.Text.Substring(nPos, m_EndPos - nPos)) Then
-                                            Return PrevDuan(rch, nPos)
+                                            Return PrevPassage(rch, nPos)
                                         End If
 
                                         For j = nPos To i
@@ -1292,7 +1292,7 @@ next1:
     ''' one, or at the text end. Paragraph mode starts after the next LF, passing over spaces,
     ''' quotes and LFs. A Pos at or within one character of the end returns "".
     ''' </summary>
-    Public Function NextDuan(ByVal rch As RichTextBox, ByVal Pos As Long) As String
+    Public Function NextPassage(ByVal rch As RichTextBox, ByVal Pos As Long) As String
         If Pos > rch.TextLength Or Pos < 0 Then
             Throw New ArgumentOutOfRangeException("pos")
 

@@ -56,9 +56,9 @@ Partial Public Class FrmMain
             End If
             If g_VoiceReaderflag = 0 Then
                 Call OperationBtnState()
-                ' For the local voice, the passage comes from NowDuan, replacing the nowStr result
+                ' For the local voice, the passage comes from NowPassage, replacing the nowStr result
                 ' above. strIndex is used only by the online voice.
-                strNow = g_PE.NowDuan(Me.RchText, iStart)
+                strNow = g_PE.NowPassage(Me.RchText, iStart)
                 g_PE.PaintHighlight(Me.RchText)
                 Application.DoEvents()
                 My.Forms.frmsystem.TTSSpeakString(g_PE.InitReading(strNow))
@@ -120,7 +120,7 @@ Partial Public Class FrmMain
             OperationBtnState()
             Dim strPrev As String
             g_PE.ClearHighlight(Me.RchText)
-            strPrev = g_PE.PrevDuan(Me.RchText, iSplStart)
+            strPrev = g_PE.PrevPassage(Me.RchText, iSplStart)
             ' An empty previous passage ends reading instead of speaking.
             If Trim(strPrev) <> "" Then
                 g_PE.PaintHighlight(Me.RchText)
@@ -137,8 +137,8 @@ Partial Public Class FrmMain
             OperationBtnState()
             Dim strPrev As String
             g_PE.ClearHighlight(Me.RchText)
-            strPrev = g_PE.PrevDuan(Me.RchText, iSplStart)
-            ' strIndex starts from g_PE.m_EndPos as it stands after PrevDuan.
+            strPrev = g_PE.PrevPassage(Me.RchText, iSplStart)
+            ' strIndex starts from g_PE.m_EndPos as it stands after PrevPassage.
             Dim strIndex As String = g_PE.nowStr(Me.RchText, g_PE.m_EndPos, "Backward", False)
             If Trim(strPrev) <> "" Then
                 g_PE.PaintHighlight(Me.RchText)
@@ -163,7 +163,7 @@ Partial Public Class FrmMain
             OperationBtnState()
             Dim strNext As String
             g_PE.ClearHighlight(Me.RchText)
-            strNext = g_PE.NextDuan(Me.RchText, iSplStart)
+            strNext = g_PE.NextPassage(Me.RchText, iSplStart)
             ' An empty next passage ends reading instead of speaking.
             If Trim(strNext) <> "" Then
                 g_PE.PaintHighlight(Me.RchText)
@@ -180,8 +180,8 @@ Partial Public Class FrmMain
             OperationBtnState()
             Dim strNext As String
             g_PE.ClearHighlight(Me.RchText)
-            strNext = g_PE.NextDuan(Me.RchText, iSplStart)
-            ' strIndex starts from g_PE.m_EndPos as it stands after NextDuan.
+            strNext = g_PE.NextPassage(Me.RchText, iSplStart)
+            ' strIndex starts from g_PE.m_EndPos as it stands after NextPassage.
             Dim strIndex As String = g_PE.nowStr(Me.RchText, g_PE.m_EndPos, "Backward", False)
             If Trim(strNext) <> "" Then
                 g_PE.PaintHighlight(Me.RchText)
@@ -517,7 +517,7 @@ Partial Public Class FrmMain
                 g_PE.ClearHighlight(Me.RchText)
                 ' The next local passage starts from g_PE.laststartpos. An empty result ends
                 ' reading.
-                strNext = g_PE.NextDuan(Me.RchText, g_PE.laststartpos)
+                strNext = g_PE.NextPassage(Me.RchText, g_PE.laststartpos)
                 If Trim(strNext) <> "" Then
                     g_PE.PaintHighlight(Me.RchText)
                     Application.DoEvents()
@@ -610,14 +610,14 @@ k1:
             ' earlier selection.
             If p >= g_PE.PosD(g_PE.ReadNum).Dpos - 1 And p <= (g_PE.PosD(g_PE.ReadNum).Dpos + g_PE.PosD(g_PE.ReadNum).Lg - 1) Then
                 If p = g_PE.PosD(g_PE.ReadNum).Dpos - 1 Then
-                    RchText.SelectionStart = p - g_PE.g_Pianyi + iTempStart
+                    RchText.SelectionStart = p - g_PE.g_ReplaceOffset + iTempStart
                     ' The selection covers the source word as it stands in the text, not its
                     ' spoken replacement.
                     RchText.SelectionLength = Len(g_PE.pos(g_PE.ReadNum).AbbWord.SourceWord)
-                    ' g_Pianyi grows by the length difference of each replacement passed. For
+                    ' g_ReplaceOffset grows by the length difference of each replacement passed. For
                     ' example, a 3-character source word spoken as a 6-character word adds 3, so a
                     ' later spoken offset of 40 maps to 37 plus iTempStart in the text.
-                    g_PE.g_Pianyi = g_PE.g_Pianyi + Len(g_PE.pos(g_PE.ReadNum).AbbWord.ReplaceWord) - Len(g_PE.pos(g_PE.ReadNum).AbbWord.SourceWord)
+                    g_PE.g_ReplaceOffset = g_PE.g_ReplaceOffset + Len(g_PE.pos(g_PE.ReadNum).AbbWord.ReplaceWord) - Len(g_PE.pos(g_PE.ReadNum).AbbWord.SourceWord)
                     Application.DoEvents()
                     Exit Sub
                 Else
@@ -626,7 +626,7 @@ k1:
             Else
                 ' An offset past the current entry advances ReadNum and is tested against the next
                 ' entry. Past the last entry, it falls through to the plain mapping below with the
-                ' accumulated g_Pianyi.
+                ' accumulated g_ReplaceOffset.
                 If p > (g_PE.PosD(g_PE.ReadNum).Dpos + g_PE.PosD(g_PE.ReadNum).Lg - 1) Then
                     If g_PE.ReadNum < UBound(g_PE.PosD) Then
                         g_PE.ReadNum = g_PE.ReadNum + 1
@@ -634,7 +634,7 @@ k1:
                     End If
                 End If
             End If
-            RchText.SelectionStart = p - g_PE.g_Pianyi + iTempStart
+            RchText.SelectionStart = p - g_PE.g_ReplaceOffset + iTempStart
             RchText.SelectionLength = L
         Else
             ' With no replacement table, a spoken offset maps one-to-one, shifted only by the
