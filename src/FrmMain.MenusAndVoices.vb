@@ -447,7 +447,7 @@ Partial Public Class FrmMain
         PictureBox17.Image = Image.FromFile(g_AppPath & "/picture/signup/sign_on.png")
     End Sub
 
-    Private Sub PictureBox17_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
+    Private Sub PictureBox17_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox17.Click
         frmlogin.ShowDialog()
     End Sub
 

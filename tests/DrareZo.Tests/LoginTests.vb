@@ -5,7 +5,7 @@ Public Class LoginTests
     ''' </summary>
     <Fact>
     Public Sub FacebookButtonOpensFacebookWindow()
-        App.Main.BeginInvoke(New Action(Sub() App.Raise(App.Main, "PictureBox17_Click_1")))
+        App.Main.BeginInvoke(New Action(Sub() App.Raise(App.Main, "PictureBox17_Click")))
         Assert.True(App.WaitFor(Function() App.Form(Of frmlogin)() IsNot Nothing))
         Dim login As frmlogin = App.Form(Of frmlogin)()
         App.Main.BeginInvoke(New Action(Sub() login.cmdFacebook.PerformClick()))
