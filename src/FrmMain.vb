@@ -308,18 +308,21 @@ Partial Public Class FrmMain
             Dim x As Integer = 0
             While x <= Width - 1
                 LineColor = Picture.GetPixel(x, y)
-                ' A transparent pixel or the row's last pixel closes an open run; a last pixel
-                ' that is not transparent is in the run, or starts one of its own.
-                If LineColor = TransparentColor OrElse x = Width - 1 Then
-                    If inRect AndAlso LineColor <> TransparentColor Then rect.X = x : rect.Y = y : inRect = False
+                ' A transparent pixel closes an open run. The row's last pixel, when it is not
+                ' transparent, is in the run, or starts one of its own, and closes it.
+                If LineColor = TransparentColor Then
                     If Not inRect Then
-                        rect.Width = x - rect.X + If(LineColor = TransparentColor, 0, 1)
+                        rect.Width = x - rect.X
                         myRegion.Union(rect)
                     End If
                 Else
                     If inRect Then
                         rect.X = x
                         rect.Y = y
+                    End If
+                    If x = Width - 1 Then
+                        rect.Width = x - rect.X + 1
+                        myRegion.Union(rect)
                     End If
                 End If
                 inRect = LineColor = TransparentColor
